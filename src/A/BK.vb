@@ -1,0 +1,17 @@
+Namespace A
+''' <summary>
+''' Cell options read by AK.OnDrawSubItem from a sub-item's Tag.
+''' </summary>
+Friend NotInheritable Class BK
+    Friend Tag As Object
+    Friend Image As Image
+    Friend TextEllipsisPath As Boolean = False
+    Friend Value As Integer = 0
+    Friend IsActive As Boolean = True
+    Friend IsFinished As Boolean = False
+    Friend ShowBar As Boolean = False
+
+    Public Sub New()
+    End Sub
+End Class
+End Namespace

@@ -1,0 +1,232 @@
+Namespace A
+Module EK
+#Region "Global Constants"
+    Public Enum DK
+        A
+        B
+    End Enum
+    Friend Const jm As Integer = 10000
+#If DEBUG Then
+    Friend Const jn As Integer = 60
+#Else
+    Friend Const jn As Integer = 60
+#End If
+    Friend Const D As Integer = 250
+    Friend Const E As Integer = 1000
+    Friend jt As WJ
+#End Region
+#Region "Class Variables"
+    Friend jl As New List(Of FJ)
+    Friend jo As Boolean = False
+    Friend jp As Boolean = False
+    Friend jq As Integer = 0
+    Friend jr As New Dictionary(Of String, Integer)
+    Friend js As String = Application.StartupPath
+    Friend ju As Boolean = True
+    Friend jv As New Dictionary(Of Integer, RJ)
+    Friend F As Integer = 0
+    Friend jw As DK = DK.A
+    Friend jx As Boolean = False
+    Friend jy As Decimal = 0
+    Friend ka As String
+    Friend jz As String = GN.A(8134)
+    Friend kb As String
+#End Region
+#Region "Set UI Language"
+    ''' <summary>
+    ''' My.Settings.Language decides the culture: 1 uses the code CK checks for German, and any
+    ''' other value uses the other code.
+    ''' </summary>
+    Friend Sub A(ByVal language As Integer)
+        Dim asLang As Integer = My.Settings.Language
+        If asLang = 1 Then
+            YI.A.ChangeUICulture(GN.A(20726))
+        Else
+            YI.A.ChangeUICulture(GN.A(20731))
+        End If
+    End Sub
+#End Region
+#Region "Load Format Data"
+    ''' <summary>
+    ''' In each entry, aq has one flag per byte of al, and am is al.Length minus 2, e.g. a 12 byte
+    ''' al gives 10.
+    ''' </summary>
+    Friend Sub A()
+        Dim df1 As New FJ
+        With df1
+            .A = GN.A(20736)
+            .ak = DJ.A
+            .ap = GN.A(5468)
+            .al = New Byte() {13, 10, &H46, &H4C, &H56}
+            .aq = New Boolean(4) {False, False, False, False, False}
+            .am = 3
+            .B = New Byte() {}
+            .an = EJ.A
+            .C = UK.nb.GetBytes(GN.A(20759))
+            .D = New Byte() {13, 10}
+            ' The save flag is copied when the formats load, so a later settings change takes
+            ' effect only after this routine runs again.
+            .ar = My.Settings.SaveFLV
+        End With
+
+        Dim df2 As New FJ
+        With df2
+            .A = GN.A(20792)
+            .ak = DJ.A
+            .ap = GN.A(20811)
+            .al = New Byte() {13, 10, 0, 0, 0, 28, &H66, &H74, &H79, &H70, &H6D, &H70}
+            .aq = New Boolean(11) {False, False, False, False, False, False, False, False, False, False, False, False}
+            .am = 10
+            .B = New Byte() {}
+            .an = EJ.A
+            .C = UK.nb.GetBytes(GN.A(20759))
+            .D = New Byte() {13, 10}
+            .ar = My.Settings.SaveFLV
+        End With
+
+        Dim df6 As New FJ
+        With df6
+            .A = GN.A(20818)
+            .ak = DJ.A
+            .ap = GN.A(20811)
+            .al = New Byte() {13, 10, 0, 0, 0, 0, &H66, &H74, &H79, &H70}
+            .aq = New Boolean(9) {False, False, True, True, True, True, False, False, False, False}
+            .am = 8
+            .B = New Byte() {}
+            .an = EJ.A
+            .C = UK.nb.GetBytes(GN.A(20759))
+            .D = New Byte() {13, 10}
+            .ar = My.Settings.SaveMOV
+        End With
+
+        Dim df9 As New FJ
+        With df9
+            .A = GN.A(20736)
+            .ak = DJ.A
+            .ap = GN.A(5468)
+            .al = New Byte() {13, 10, 18, 0, 3, &H4B, 0, 0, 0, 0, 0, 0, 0, 2, 0, &HA, &H6F, &H6E, &H4D, &H65, &H74, &H61, &H44, &H61, &H74, &H61}
+            .aq = New Boolean(25) {False, False, True, True, True, True, True, True, True, True, True, True, True, False, False, False, False, False, False, False, False, False, False, False, False, False}
+            .am = 24
+            .B = New Byte() {&H46, &H4C, &H56, 1, 5, 0, 0, 0, 9, 0, 0, 0, 0}
+            ' This is the only entry that sets a byte run in B, uses EJ.C and fills F.
+            .an = EJ.C
+            .C = UK.nb.GetBytes(GN.A(20759))
+            .D = New Byte() {13, 10}
+            .F = UK.nb.GetBytes(GN.A(20873))
+            .ar = My.Settings.SaveFLV
+        End With
+        ' jl is only appended to, so a second call adds every entry again.
+        jl.Add(df1)
+        jl.Add(df2)
+        jl.Add(df6)
+        jl.Add(df9)
+    End Sub
+#End Region
+#Region "Find FileSize - either from String in Filedata or Postdata"
+    ' Find Position and length for File Size
+    Friend Function A(ByVal data() As Byte, ByVal ev As FJ, Optional ByVal i As Integer = 0, Optional ByVal ex As Boolean = False) As Long
+
+        Dim vStart As Integer = TK.A(Of Byte)(data, ev.C, i, ex, Nothing) '(Package , Identifier , Start position, Search from end Yes/No)
+
+        '-- Fileinfo Field not found
+        If vStart < 0 Then Return -1
+
+        Dim index As Integer = TK.A(Of Byte)(data, ev.D, vStart + 1, True, Nothing)
+        ' This is the length of the digits between the end of C and the start of D, e.g. vStart
+        ' 100, C.Length 16 and index 120 give 4 bytes from position 116.
+        Dim VBytes As Integer = (index - 1) - (vStart + ev.C.Length) + 1
+        Dim cBytes(VBytes - 1) As Byte
+        Array.Copy(data, vStart + ev.C.Length, cBytes, 0, VBytes) '(Source,Start Position, Destination,Target Array Start Pos, Length)
+
+        Return A(cBytes)
+
+    End Function
+
+#End Region
+#Region "Show/Hide icon in System Tray"
+    Friend Sub A(ByVal showIcon As Boolean)
+        ' ju keeps the requested state, while only the context menu is attached or cleared here.
+        ju = showIcon
+        If showIcon Then
+            YI.A.A().A().ContextMenuStrip = YI.A.A().YB
+        Else
+            YI.A.A().A().ContextMenuStrip = Nothing
+        End If
+    End Sub
+#End Region
+#Region "Download Completed"
+    Friend Sub B(ByVal id As Integer)
+
+        ' An id missing from jv throws KeyNotFoundException.
+        Dim cl As RJ = jv(id)
+
+        If Not cl.A() = PJ.A AndAlso cl.fq <> "" AndAlso Not cl.fs AndAlso Not cl.I Then
+            Try
+                Process.Start(cl.fq)
+            Catch
+                ' Any failure to start the file leads to the codec prompt, keyed on the lowercased
+                ' extension.
+                A(IO.Path.GetExtension(cl.fq).ToLower)
+            End Try
+        End If
+    End Sub
+
+    Friend Sub A(ByVal extension As String)
+        Dim dr As DialogResult
+        ' Only this extension gets the extra lead-in message, and every other extension shares one
+        ' prompt.
+        If extension = GN.A(7843) Then
+            dr = MessageBox.Show(ZJ.NoMPFLV & GN.A(7583) & ZJ.WantToDownloadMPFLV, ZJ.MPNotFound, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+        Else
+            dr = MessageBox.Show(GN.A(7583) & ZJ.WantToDownloadMP, ZJ.MPNotFound, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+        End If
+        If dr = DialogResult.Yes Then
+            B()
+        End If
+    End Sub
+
+    Friend Sub B()
+
+        If YI.A.A().WindowState <> FormWindowState.Minimized Then
+            YI.A.A.WindowState = FormWindowState.Minimized
+        End If
+        Process.Start(ZJ.URLCodecs)
+
+    End Sub
+#End Region
+    Friend Sub B(ByVal action As String)
+        Dim sB As String = GN.A(20731)
+        Dim strTargetDir As String = GN.A(20908)
+        If Not kb = GN.A(8169) Then
+            strTargetDir = GN.A(20925) & kb.ToUpper
+        End If
+        ' Language 1 overrides both values, so kb has no effect in that case.
+        If My.Settings.Language = 1 Then
+            sB = GN.A(20726)
+            strTargetDir = GN.A(20936)
+        End If
+        SK.A(GN.A(20953) & sB & GN.A(21050) & action & F.ToString & GN.A(21061) & My.Settings.setStartCount.ToString & GN.A(21064) & Application.ProductVersion & strTargetDir & JK.B(True, True), YI.A.A, True)
+    End Sub
+
+#Region "File Size conversion"
+    ''' <summary>
+    ''' Each byte becomes one character, and CInt parses the result, so empty or non-digit data
+    ''' throws and values above Integer.MaxValue overflow.
+    ''' </summary>
+    Friend Function A(ByVal data() As Byte) As Integer
+        Dim sb As New Text.StringBuilder
+        '----> Reconstruct number from Bytes
+        For i As Integer = 0 To data.Length - 1
+            sb.Append(ChrW(data(i)))
+        Next
+
+        '---> Convert to Integer
+        Return CInt(sb.ToString())
+    End Function
+#End Region
+
+    Friend Sub C()
+        YI.A.A.ShowDialog()
+    End Sub
+End Module
+End Namespace

@@ -1,0 +1,32 @@
+Namespace A
+''' <summary>
+''' Holds only fields. ap, ar, ak and an have initializers, and every array field starts as Nothing.
+''' </summary>
+Friend NotInheritable Class FJ
+
+    Friend A As String
+
+    Friend ak As DJ = DJ.A
+
+    Friend al() As Byte
+
+    Friend am As Integer
+
+    Friend B() As Byte
+
+    Friend an As EJ = EJ.A
+
+    Friend C() As Byte
+
+    Friend D() As Byte
+    Friend E() As Byte
+
+    Friend ao As Integer
+
+    Friend F() As Byte
+    Friend ap As String = "root/vd5"
+    Friend aq() As Boolean
+
+    Friend ar As Boolean = True
+End Class
+End Namespace

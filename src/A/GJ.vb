@@ -1,0 +1,57 @@
+Imports System.Reflection
+Namespace A
+Public NotInheritable Class GJ
+    Inherits Form
+
+    Private isActive As Boolean = False
+
+    Public Sub New()
+        ' This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        ' Add any initialization after the InitializeComponent() call.
+    End Sub
+
+    Private Sub GJ_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
+        ' Activated fires each time the form regains focus, so this flag makes EK.A(False) run
+        ' once per showing.
+        If Not isActive Then
+            isActive = True
+            EK.A(False)
+        End If
+    End Sub
+
+    Private Sub GJ_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Clearing the flag lets the next showing call EK.A(False) again, pairing it with
+        ' EK.A(True).
+        isActive = False
+        EK.A(True)
+    End Sub
+    Private Sub GJ_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim title As String
+        If (YI.A.Info.Title <> "") Then
+            title = YI.A.Info.Title
+        Else
+            ' An empty title falls back to the assembly's file name, so "tool.exe" becomes "tool".
+            title = System.IO.Path.GetFileNameWithoutExtension(YI.A.Info.AssemblyName)
+        End If
+        Me.Text = String.Format(ZJ.About & ":{0}", title)
+        Me.LabelProductName.Text = YI.A.Info.ProductName
+        Me.LabelVersion.Text = String.Format(ZJ.Version & ":{0}", YI.A.Info.Version.ToString)
+        Me.LabelCopyright.Text = YI.A.Info.Copyright
+        Me.TextBoxDescription.Text = ZJ.ProgramShortDesc
+        SN.Text = ZJ.Thisisatrialversion
+        ' This appends to the text set above, so it must run after that line. The first format
+        ' fills {0} with a line break and {1} with EK.jz.
+        TextBoxDescription.Text = TextBoxDescription.Text & vbCrLf & String.Format(ZJ.Trialversionislimitedto5downloads, vbCrLf, EK.jz) & vbCrLf & String.Format(ZJ.Flashvideosthatexceedlimit, EK.jz) & vbCrLf & ZJ.AlsoTrialVersiondoesnotallow
+        bBuy.Visible = True
+    End Sub
+
+    Private Sub bBuy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bBuy.Click
+        EK.B("https://shop.example/orders/buynow/10039")
+    End Sub
+    Private Sub bOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bOK.Click
+        Me.Close()
+    End Sub
+End Class
+End Namespace
