@@ -44,7 +44,7 @@ End Class
             ' (parts still to fill), leaving room for the later parts. Downward subtracts at most
             ' share - 1, so the part stays at least 1. For the last part share equals total, so
             ' upward adds 0.
-            Dim part As Integer = share + If(UK.nd.qk(), UK.nd.B(0, total - share - minPart * (parts - index - 1)), -1 * UK.nd.B(0, share))
+            Dim part As Integer = share + If(Consts.Rng.qk(), Consts.Rng.B(0, total - share - minPart * (parts - index - 1)), -1 * Consts.Rng.B(0, share))
             If part < minPart Then part = minPart
             result(index) = part
             total -= part
@@ -61,7 +61,7 @@ End Class
             total -= extra * parts
             If total > 0 Then
                 ' B(0, Length) yields 0 to Length - 1, always a valid index.
-                result(UK.nd.B(0, result.Length)) += total
+                result(Consts.Rng.B(0, result.Length)) += total
             End If
         End If
         Return result
@@ -161,9 +161,9 @@ End Class
         Dim symbols As Char()
         If upperCase Then
             ' toBase must not exceed the length of the symbol table.
-            symbols = UK.mt
+            symbols = Consts.DigitsUpperLetters.ToCharArray()
         Else
-            symbols = UK.mu
+            symbols = Consts.DigitsLowerLetters.ToCharArray()
         End If
         ' Skips leading zeros, so "0" builds an empty string that the default totalWidth of 1 pads
         ' to "0". "ff" from 16 to 10 gives "255".
@@ -203,9 +203,9 @@ End Class
                     Dim builder As New Text.StringBuilder()
                     Dim symbols() As Char
                     If upperCase Then
-                        symbols = UK.mt
+                        symbols = Consts.DigitsUpperLetters.ToCharArray()
                     Else
-                        symbols = UK.mu
+                        symbols = Consts.DigitsLowerLetters.ToCharArray()
                     End If
                     ' Zero skips the loop and relies on padding for its digit. 255 in base 36 is 7
                     ' * 36 + 3, giving "73".

@@ -151,7 +151,7 @@ Friend NotInheritable Class AK
             End If
         ElseIf m.Msg = &H204E Then 'WM_REFLECT + WM_NOTIFY
             Dim nm As EN = CType(m.GetLParam(GetType(EN)), EN)
-            If nm.pa = -12 Then 'NM_CUSTOMDRAW 
+            If nm.Param = -12 Then 'NM_CUSTOMDRAW 
                 ' Outside a WM_PAINT the notification is dropped and nothing is owner-drawn.
                 If _ERender Then MyBase.WndProc(m)
             Else

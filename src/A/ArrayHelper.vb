@@ -611,7 +611,7 @@ FNext2:
                 tempO -= 1
                 ' Here We have maximum value - addition for 'Length', where rand number 
                 ' generated in range from 0 <= value < 1 (length is positive!)
-                Dim n As Integer = CInt(Offset + Consts.Rng.Rand() * (tempO - Offset)) ' Casting from Double
+                Dim n As Integer = CInt(Offset + Consts.Rng.qi() * (tempO - Offset)) ' Casting from Double
                 Dim O As T = tSrc(tempO)
                 tSrc(tempO) = tSrc(n)
                 tSrc(n) = O

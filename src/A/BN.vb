@@ -1,7 +1,7 @@
 Namespace A
 
 ''' <summary>
-''' Setters multiply by SK.lt before storing, so getters return the scaled value rather than the one
+''' Setters multiply by GraphicsFX.HidpiScalingW before storing, so getters return the scaled value rather than the one
 ''' assigned.
 ''' </summary>
 Friend Structure BN
@@ -20,7 +20,7 @@ Friend Structure BN
         End Get
         Set(ByVal value As Integer)
             ' CInt rounds half to even, so a factor of 1.25 turns 10 into 12, not 13.
-            mLeft = CInt(CSng(value * SK.lt))
+            mLeft = CInt(CSng(value * GraphicsFX.HidpiScalingW))
         End Set
     End Property
 
@@ -29,7 +29,7 @@ Friend Structure BN
             Return mRight
         End Get
         Set(ByVal value As Integer)
-            mRight = CInt(CSng(value * SK.lt))
+            mRight = CInt(CSng(value * GraphicsFX.HidpiScalingW))
         End Set
     End Property
 
@@ -38,7 +38,7 @@ Friend Structure BN
             Return mTop
         End Get
         Set(ByVal value As Integer)
-            mTop = CInt(CSng(value * SK.lt))
+            mTop = CInt(CSng(value * GraphicsFX.HidpiScalingW))
         End Set
     End Property
 
@@ -47,7 +47,7 @@ Friend Structure BN
             Return mBottom
         End Get
         Set(ByVal value As Integer)
-            mBottom = CInt(CSng(value * SK.lt))
+            mBottom = CInt(CSng(value * GraphicsFX.HidpiScalingW))
         End Set
     End Property
 

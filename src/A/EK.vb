@@ -40,9 +40,9 @@ Module EK
     Friend Sub A(ByVal language As Integer)
         Dim asLang As Integer = My.Settings.Language
         If asLang = 1 Then
-            YI.A.ChangeUICulture(GN.A(20726))
+            My.Application.ChangeUICulture(GN.A(20726))
         Else
-            YI.A.ChangeUICulture(GN.A(20731))
+            My.Application.ChangeUICulture(GN.A(20731))
         End If
     End Sub
 #End Region
@@ -62,7 +62,7 @@ Module EK
             .am = 3
             .B = New Byte() {}
             .an = EJ.A
-            .C = UK.nb.GetBytes(GN.A(20759))
+            .C = Consts.AsciiEnc.GetBytes(GN.A(20759))
             .D = New Byte() {13, 10}
             ' The save flag is copied when the formats load, so a later settings change takes
             ' effect only after this routine runs again.
@@ -79,7 +79,7 @@ Module EK
             .am = 10
             .B = New Byte() {}
             .an = EJ.A
-            .C = UK.nb.GetBytes(GN.A(20759))
+            .C = Consts.AsciiEnc.GetBytes(GN.A(20759))
             .D = New Byte() {13, 10}
             .ar = My.Settings.SaveFLV
         End With
@@ -94,7 +94,7 @@ Module EK
             .am = 8
             .B = New Byte() {}
             .an = EJ.A
-            .C = UK.nb.GetBytes(GN.A(20759))
+            .C = Consts.AsciiEnc.GetBytes(GN.A(20759))
             .D = New Byte() {13, 10}
             .ar = My.Settings.SaveMOV
         End With
@@ -110,9 +110,9 @@ Module EK
             .B = New Byte() {&H46, &H4C, &H56, 1, 5, 0, 0, 0, 9, 0, 0, 0, 0}
             ' This is the only entry that sets a byte run in B, uses EJ.C and fills F.
             .an = EJ.C
-            .C = UK.nb.GetBytes(GN.A(20759))
+            .C = Consts.AsciiEnc.GetBytes(GN.A(20759))
             .D = New Byte() {13, 10}
-            .F = UK.nb.GetBytes(GN.A(20873))
+            .F = Consts.AsciiEnc.GetBytes(GN.A(20873))
             .ar = My.Settings.SaveFLV
         End With
         ' jl is only appended to, so a second call adds every entry again.
@@ -126,12 +126,12 @@ Module EK
     ' Find Position and length for File Size
     Friend Function A(ByVal data() As Byte, ByVal ev As FJ, Optional ByVal i As Integer = 0, Optional ByVal ex As Boolean = False) As Long
 
-        Dim vStart As Integer = TK.A(Of Byte)(data, ev.C, i, ex, Nothing) '(Package , Identifier , Start position, Search from end Yes/No)
+        Dim vStart As Integer = ArrayHelper.PosOf(Of Byte)(data, ev.C, i, ex, Nothing) '(Package , Identifier , Start position, Search from end Yes/No)
 
         '-- Fileinfo Field not found
         If vStart < 0 Then Return -1
 
-        Dim index As Integer = TK.A(Of Byte)(data, ev.D, vStart + 1, True, Nothing)
+        Dim index As Integer = ArrayHelper.PosOf(Of Byte)(data, ev.D, vStart + 1, True, Nothing)
         ' This is the length of the digits between the end of C and the start of D, e.g. vStart
         ' 100, C.Length 16 and index 120 give 4 bytes from position 116.
         Dim VBytes As Integer = (index - 1) - (vStart + ev.C.Length) + 1
@@ -148,9 +148,9 @@ Module EK
         ' ju keeps the requested state, while only the context menu is attached or cleared here.
         ju = showIcon
         If showIcon Then
-            YI.A.A().A().ContextMenuStrip = YI.A.A().YB
+            My.Forms.SJ.A().ContextMenuStrip = My.Forms.SJ.YB
         Else
-            YI.A.A().A().ContextMenuStrip = Nothing
+            My.Forms.SJ.A().ContextMenuStrip = Nothing
         End If
     End Sub
 #End Region
@@ -187,8 +187,8 @@ Module EK
 
     Friend Sub B()
 
-        If YI.A.A().WindowState <> FormWindowState.Minimized Then
-            YI.A.A.WindowState = FormWindowState.Minimized
+        If My.Forms.SJ.WindowState <> FormWindowState.Minimized Then
+            My.Forms.SJ.WindowState = FormWindowState.Minimized
         End If
         Process.Start(ZJ.URLCodecs)
 
@@ -205,7 +205,7 @@ Module EK
             sB = GN.A(20726)
             strTargetDir = GN.A(20936)
         End If
-        SK.A(GN.A(20953) & sB & GN.A(21050) & action & F.ToString & GN.A(21061) & My.Settings.setStartCount.ToString & GN.A(21064) & Application.ProductVersion & strTargetDir & JK.B(True, True), YI.A.A, True)
+        GraphicsFX.RunProcOpen(GN.A(20953) & sB & GN.A(21050) & action & F.ToString & GN.A(21061) & My.Settings.setStartCount.ToString & GN.A(21064) & Application.ProductVersion & strTargetDir & VDownloader.ApplicationInterface.GetProductTitle(True, True), My.Forms.SJ, True)
     End Sub
 
 #Region "File Size conversion"
@@ -226,7 +226,7 @@ Module EK
 #End Region
 
     Friend Sub C()
-        YI.A.A.ShowDialog()
+        My.Forms.SJ.ShowDialog()
     End Sub
 End Module
 End Namespace

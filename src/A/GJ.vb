@@ -29,16 +29,16 @@ Public NotInheritable Class GJ
     End Sub
     Private Sub GJ_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim title As String
-        If (YI.A.Info.Title <> "") Then
-            title = YI.A.Info.Title
+        If (My.Application.Info.Title <> "") Then
+            title = My.Application.Info.Title
         Else
             ' An empty title falls back to the assembly's file name, so "tool.exe" becomes "tool".
-            title = System.IO.Path.GetFileNameWithoutExtension(YI.A.Info.AssemblyName)
+            title = System.IO.Path.GetFileNameWithoutExtension(My.Application.Info.AssemblyName)
         End If
         Me.Text = String.Format(ZJ.About & ":{0}", title)
-        Me.LabelProductName.Text = YI.A.Info.ProductName
-        Me.LabelVersion.Text = String.Format(ZJ.Version & ":{0}", YI.A.Info.Version.ToString)
-        Me.LabelCopyright.Text = YI.A.Info.Copyright
+        Me.LabelProductName.Text = My.Application.Info.ProductName
+        Me.LabelVersion.Text = String.Format(ZJ.Version & ":{0}", My.Application.Info.Version.ToString)
+        Me.LabelCopyright.Text = My.Application.Info.Copyright
         Me.TextBoxDescription.Text = ZJ.ProgramShortDesc
         SN.Text = ZJ.Thisisatrialversion
         ' This appends to the text set above, so it must run after that line. The first format

@@ -11,11 +11,11 @@ Friend Module GL
     Friend Function A(Of T)(ByVal targetType As Type, ByVal method As String) As T
         ' Matches the method name ignoring case, binds a static method on targetType, and throws
         ' when none matches.
-        Return DirectCast([Delegate].CreateDelegate(GetType(T), targetType, method, True), T)
+        Return DirectCast(CObj([Delegate].CreateDelegate(GetType(T), targetType, method, True)), T)
     End Function
     Friend Function A(Of T)(ByVal target As Object, ByVal method As String) As T
         ' Same as above, but binds an instance method on target.
-        Return DirectCast([Delegate].CreateDelegate(GetType(T), target, method, True), T)
+        Return DirectCast(CObj([Delegate].CreateDelegate(GetType(T), target, method, True)), T)
     End Function
     Friend Function A(Of T)(ByVal propertyName As String, ByVal typeName As String, Optional ByVal assemblyName As String = Nothing, Optional ByVal keyToken As String = Nothing, Optional ByVal version As Integer = 2) As T
         ' The type must resolve, and the property must be public and static.

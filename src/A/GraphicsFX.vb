@@ -217,7 +217,7 @@ Namespace A
                 ' box and not thrown to the caller.
                 Process.Start(startInfo)
             Catch ex As Exception
-                MessageBox.Show("The application '" & filename & "' could not be started. " & ex.Message & ".", AppInfo.GetTitle(False, True, False), MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show("The application '" & filename & "' could not be started. " & ex.Message & ".", VDownloader.ApplicationInterface.GetProductTitle(False, True, False), MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End Sub
 

@@ -89,7 +89,7 @@ Module NL
         Dim res As New StringBuilder()
 
         For i As Int32 = 1 To length
-            res.Append(charArray(UK.nd.A(count)))
+            res.Append(charArray(Consts.Rng.A(count)))
         Next
 
         Return res.ToString()

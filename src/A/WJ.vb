@@ -1,0 +1,4 @@
+Namespace A
+Friend NotInheritable Class WJ
+End Class
+End Namespace

@@ -1,0 +1,74 @@
+Namespace VDownloader
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class SJ
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+    Me.components = New System.ComponentModel.Container()
+    Me.lvDownloads = New Global.A.AK()
+    Me.niTray = New System.Windows.Forms.NotifyIcon(Me.components)
+    Me.YB = New System.Windows.Forms.ContextMenuStrip(Me.components)
+    Me.miAbout = New System.Windows.Forms.ToolStripMenuItem()
+    Me.YB.SuspendLayout
+    Me.SuspendLayout
+    '
+    'lvDownloads
+    '
+    Me.lvDownloads.Dock = System.Windows.Forms.DockStyle.Fill
+    Me.lvDownloads.Name = "lvDownloads"
+    Me.lvDownloads.TabIndex = 0
+    Me.lvDownloads.View = System.Windows.Forms.View.Details
+    '
+    'niTray
+    '
+    Me.niTray.ContextMenuStrip = Me.YB
+    Me.niTray.Icon = System.Drawing.SystemIcons.Application
+    Me.niTray.Text = "VDownloader"
+    Me.niTray.Visible = true
+    '
+    'YB
+    '
+    Me.YB.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.miAbout})
+    Me.YB.Name = "YB"
+    '
+    'miAbout
+    '
+    Me.miAbout.Name = "miAbout"
+    '
+    'SJ
+    '
+    Me.AutoScaleDimensions = New System.Drawing.SizeF(6!, 13!)
+    Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+    Me.ClientSize = New System.Drawing.Size(640, 360)
+    Me.Controls.Add(Me.lvDownloads)
+    Me.Name = "SJ"
+    Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+    Me.YB.ResumeLayout(false)
+    Me.ResumeLayout(false)
+
+End Sub
+    Friend WithEvents lvDownloads As Global.A.AK
+    Friend WithEvents niTray As System.Windows.Forms.NotifyIcon
+    Friend WithEvents YB As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents miAbout As System.Windows.Forms.ToolStripMenuItem
+End Class
+End Namespace

@@ -1,0 +1,27 @@
+Namespace VDownloader
+''' <summary>
+''' The main window: the download list, and the tray icon whose menu opens the About box.
+''' </summary>
+Public NotInheritable Class SJ
+
+    Public Sub New()
+        InitializeComponent()
+        Me.Text = GetProductTitle()
+        lvDownloads.EmptyText = Global.A.ZJ.ListNoItems
+        miAbout.Text = Global.A.ZJ.About
+    End Sub
+
+    ''' <summary>
+    ''' The tray icon. EK attaches YB to it, or detaches it while the About box is open.
+    ''' </summary>
+    Friend Function A() As NotifyIcon
+        Return niTray
+    End Function
+
+    Private Sub miAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miAbout.Click
+        Using about As New Global.A.GJ
+            about.ShowDialog()
+        End Using
+    End Sub
+End Class
+End Namespace
