@@ -569,7 +569,7 @@ FNext1:
                 Dim ol2 As Integer = 0
                 For s As Integer = pos To ol2 Step -1
                     For i As Integer = 0 To ol1
-                        If (s - i) >= ol2 Then
+                        If (s + i) < srcArr.Length Then
                             If soWC Then
                                 If srcArr(s + i).Equals(find(i)) OrElse allowWildcards(i) Then
                                     Continue For
@@ -580,7 +580,7 @@ FNext1:
                                 If Not srcArr(s + i).Equals(find(i)) Then GoTo FNext2
                             End If
                         Else
-                            Return -1
+                            GoTo FNext2
                         End If
                     Next
 
