@@ -50,6 +50,11 @@ Public Class ArrayHelperTests
         items = {"a", "b", "c"}
         ArrayHelper.RemoveRange(items, 1, 9)
         Assert.Equal({"a"}, items)
+        For Each removal In {Tuple.Create(0, 2, "cdef"), Tuple.Create(2, 2, "abef"), Tuple.Create(4, 1, "abcdf")}
+            items = {"a", "b", "c", "d", "e", "f"}
+            ArrayHelper.RemoveRange(items, removal.Item1, removal.Item2)
+            Assert.Equal(removal.Item3, String.Concat(items))
+        Next
         Assert.Equal({"a", "c"}, ArrayHelper.RemoveAt({"a", "b", "c"}, 1))
         Assert.Equal({"b", "c"}, ArrayHelper.RemoveAt({"a", "b", "c"}, 0))
         Assert.Empty(ArrayHelper.RemoveAt({"a"}, 0))
@@ -93,6 +98,8 @@ Public Class ArrayHelperTests
         Assert.Equal(0, ArrayHelper.PosOf(data, {1, 2}, 5, False))
         Assert.Equal(3, ArrayHelper.PosOf(data, {9, 3}, 5, False, {True, False}))
         Assert.Equal(-1, ArrayHelper.PosOf(data, {4, 1}, 5, False))
+        Assert.Equal(0, ArrayHelper.PosOf({6, 2, 8, 2, 8, 4}, {6, 2}, 1, False))
+        Assert.Equal(0, ArrayHelper.PosOf({6, 2, 8, 2, 8, 4}, {6}, 0, False))
     End Sub
 
     <Fact>

@@ -33,6 +33,7 @@ Public Class GraphicsFXTests
             settings.MonospaceFontSizePt = 20
             Using font As Font = GraphicsFX.GetMonospaceFont()
                 Assert.Equal(16.0F, font.Size)
+                Assert.Equal(FontFamily.GenericMonospace.Name, font.FontFamily.Name)
             End Using
             Assert.Equal(1, settings.MonospaceFont)
             settings.Reload()

@@ -56,6 +56,8 @@ Public Class NLTests
         Assert.Equal(3, NL.Occurrences("banana", "a"c))
         Assert.Equal(1, NL.Occurrences("banana", "a"c, 2))
         Assert.Equal(2, NL.Occurrences("banana", "a"c, -1, True))
+        Assert.Equal(2, NL.Occurrences("xxx", "x"c, -1, True))
+        Assert.Equal(2, NL.Occurrences("p,q,r,", ","c, -1, True))
         Assert.Equal(3, NL.IndexOfOccurrence("banana", "an", 2))
         Assert.Equal(-1, NL.IndexOfOccurrence("banana", "an", 3))
     End Sub

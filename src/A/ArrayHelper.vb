@@ -313,13 +313,13 @@ Namespace A
             If ary.Length = 1 Then ' If we need to remove the only one element, let's call Clear here
                 ary = New T() {}
             Else
-                Dim cnt As Integer = Math.Min(count, ary.Length - 1)
+                Dim cnt As Integer = Math.Min(count, ary.Length - pos)
                 ' We have string #4,2 (array(3 and 4))
-                If cnt < ary.Length - 1 Then
-                    Array.Copy(ary, cnt + 1, ary, pos, ary.Length - 1 - cnt)
-                    ReDim Preserve ary(pos + ary.Length - cnt - 2)
+                If pos + cnt < ary.Length Then
+                    Array.Copy(ary, pos + cnt, ary, pos, ary.Length - pos - cnt)
+                    ReDim Preserve ary(ary.Length - cnt - 1)
 
-                Else ' We have to remove the last char only
+                Else ' We have to remove the tail only
                     ReDim Preserve ary(pos - 1)
                 End If
             End If
@@ -564,7 +564,7 @@ FNext1:
             Else
 
                 ' With Return on first None
-                If pos < find.Length Then Return -1
+                If srcArr.Length < find.Length Then Return -1
                 Dim ol1 As Integer = find.Length - 1
                 Dim ol2 As Integer = 0
                 For s As Integer = pos To ol2 Step -1

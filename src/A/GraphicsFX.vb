@@ -299,7 +299,7 @@ Namespace A
             If r Is Nothing Then
                 ' Try generic monospace
                 If JaldeDor.CommonSettings.Default.MonospaceFont <> 1 Then JaldeDor.CommonSettings.Default.MonospaceFont = 1
-                r = New Font("", sizeInner)
+                r = New Font(FontFamily.GenericMonospace, sizeInner)
 
             End If
             ' Saving the fallback means the next start uses the font that was actually available.

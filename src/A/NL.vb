@@ -565,20 +565,10 @@ Module NL
             len = Math.Min(array.Length - 1, toPosition)
         End If
 
-        If ignoreLastOne Then
-
-            For index As Int32 = 0 To len
-                If array(index) = match Then
-                    len -= 1
-                    If index <= len Then result += 1
-                End If
-            Next
-        Else
-
-            For index As Int32 = 0 To len
-                If array(index) = match Then result += 1
-            Next
-        End If
+        For index As Int32 = 0 To len
+            If array(index) = match Then result += 1
+        Next
+        If ignoreLastOne AndAlso result > 0 Then result -= 1
 
         Return result
     End Function
