@@ -51,6 +51,10 @@ Public Class StartTests
             Assert.Equal(ZJ.ListNoItems, window.lvDownloads.EmptyText)
             Assert.Same(window.YB, window.A().ContextMenuStrip)
             Assert.Equal(ZJ.About, Assert.Single(window.YB.Items.Cast(Of ToolStripItem)()).Text)
+            window.Show()
+            Assert.True(window.A().Visible)
+            window.Close()
+            Assert.False(window.A().Visible)
         End Using
     End Sub
 

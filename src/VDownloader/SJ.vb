@@ -18,6 +18,13 @@ Public NotInheritable Class SJ
         Return niTray
     End Function
 
+    ''' <summary>
+    ''' The tray icon leaves the tray with the window, before the message loop ends.
+    ''' </summary>
+    Private Sub SJ_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        niTray.Visible = False
+    End Sub
+
     Private Sub miAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miAbout.Click
         Using about As New Global.A.GJ
             about.ShowDialog()
