@@ -58,6 +58,7 @@ Public Class ArrayHelperTests
         Assert.Equal({"a", "c"}, ArrayHelper.RemoveAt({"a", "b", "c"}, 1))
         Assert.Equal({"b", "c"}, ArrayHelper.RemoveAt({"a", "b", "c"}, 0))
         Assert.Empty(ArrayHelper.RemoveAt({"a"}, 0))
+        Assert.Empty(ArrayHelper.RemoveAt({7}, 0))
     End Sub
 
     <Fact>

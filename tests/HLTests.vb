@@ -28,6 +28,13 @@ Public Class HLTests
         Next
         Assert.Equal(0, rng.A(1))
         Assert.Equal(5, rng.B(5, 6))
+        ' Every result of a bounded draw is equally likely, the end ones too.
+        Dim drawn(2) As Integer, ranged(2) As Integer
+        For i As Integer = 1 To 30000
+            drawn(rng.A(3)) += 1
+            ranged(rng.B(4, 7) - 4) += 1
+        Next
+        Assert.All(drawn.Concat(ranged), Sub(count) Assert.InRange(count, 9500, 10500))
     End Sub
 
     <Fact>

@@ -45,6 +45,7 @@ Public Class LLTests
         Assert.Equal("73", LL.A(255L, CByte(36)))
         Assert.Equal("00000101", LL.A(5L, CByte(2), True, CByte(8)))
         Assert.Equal("0", LL.A(0L, CByte(36)))
+        Assert.Equal("-73", LL.A(-255L, CByte(36)))
         Assert.Equal(255L, LL.A("73", CByte(36)))
         Assert.Equal(5L, LL.A("101", CByte(2)))
         Assert.Equal(42L, LL.A("42", CByte(10)))
@@ -54,7 +55,7 @@ Public Class LLTests
     Public Sub CommonBasesConvertWithPadding()
         Assert.Equal("11111111", LL.B("ff", 16, 2, True))
         Assert.Equal("00FF", LL.B("255", 10, 16, True, 4))
-        Assert.Equal("255", LL.B("ff", 16, 10, True, 6))
+        Assert.Equal("000255", LL.B("ff", 16, 10, True, 6))
         Assert.Equal("00AB", LL.B("ab", 16, 16, True, 4))
         Assert.Equal("377", LL.B("11111111", 2, 8, True))
     End Sub

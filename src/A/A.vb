@@ -208,12 +208,14 @@ End Class
                         symbols = Consts.DigitsLowerLetters.ToCharArray()
                     End If
                     ' Zero skips the loop and relies on padding for its digit. 255 in base 36 is 7
-                    ' * 36 + 3, giving "73".
+                    ' * 36 + 3, giving "73", and -255 gives "-73".
+                    Dim negative As Boolean = number < 0L
                     Do While number <> 0L
                         Dim quotient As Long = number \ CLng(toBase)
-                        builder.Append(symbols(CInt(number - quotient * CLng(toBase))))
+                        builder.Append(symbols(CInt(Math.Abs(number - quotient * CLng(toBase)))))
                         number \= CLng(toBase)
                     Loop
+                    If negative Then builder.Append("-"c)
                     Dim reversed(builder.Length - 1) As Char
                     builder.CopyTo(0, reversed, 0, builder.Length)
                     Array.Reverse(reversed)
@@ -250,6 +252,7 @@ End Class
             ElseIf code > 96 AndAlso code < 123 Then
                 digit = code - 87
             End If
+            If digit < 0 Then Throw New FormatException()
             result += digit * multiplier
             multiplier *= CLng(fromBase)
         Next index
@@ -276,8 +279,8 @@ End Class
         ' Goes through a Long, so the value must fit Long.
         If fromBase = 10 Then value = CLng(number) Else value = A(number, fromBase)
         If toBase = 10 Then
-            ' Decimal output is returned without totalWidth padding.
-            Return value.ToString()
+            ' Pads only shorter results and never truncates.
+            Return value.ToString().PadLeft(totalWidth, padChar)
         Else
             Return A(value, toBase, upperCase, totalWidth, padChar)
         End If

@@ -186,6 +186,10 @@ Friend NotInheritable Class AK
                 RedrawItems(Item.Index, Item.Index, False)
                 _PrevId = Item.Index
             End If
+        ElseIf _PrevId > -1 AndAlso _PrevId < Items.Count Then
+            ' Off the rows, the old row is redrawn so its hover highlight is cleared.
+            RedrawItems(_PrevId, _PrevId, False)
+            _PrevId = -1
         End If
         MyBase.OnMouseMove(e)
     End Sub
@@ -261,12 +265,14 @@ Friend NotInheritable Class AK
                 e.Graphics.DrawLine(borderPen, e.Bounds.Right - 1, e.Bounds.Y + 1, e.Bounds.Right - 1, e.Bounds.Bottom - 5)
                 e.Graphics.DrawLine(borderPen, e.Bounds.X + 2, e.Bounds.Bottom - 2, e.Bounds.Right - 2, e.Bounds.Bottom - 2)
                 e.Graphics.DrawLine(borderPen, e.Bounds.X + 1, e.Bounds.Y + 1, e.Bounds.X + 1, e.Bounds.Bottom - 5)
+                borderPen.Dispose()
             End If
 
             If blend IsNot Nothing Then
-                Dim lgb As New LinearGradientBrush(rect, Color.White, Color.Black, LinearGradientMode.Vertical)
-                lgb.InterpolationColors = blend
-                e.Graphics.FillRectangle(lgb, rect)
+                Using lgb As New LinearGradientBrush(rect, Color.White, Color.Black, LinearGradientMode.Vertical)
+                    lgb.InterpolationColors = blend
+                    e.Graphics.FillRectangle(lgb, rect)
+                End Using
             End If
         Else
             e.DrawDefault = True

@@ -359,9 +359,9 @@ Namespace A
                 End If
             End If
 RemoveAndClearIfArrayIsEmpty:
-            ' For value types, obj never compares as Nothing, so the result here is a one-item
-            ' array holding obj, or its default value when obj is omitted.
-            If obj Is Nothing Then Return New T() {}
+            ' The result here is empty when obj is omitted (or is its type's default value), else a
+            ' one-item array holding obj.
+            If EqualityComparer(Of T).Default.Equals(obj, Nothing) Then Return New T() {}
             Dim vRE2(0) As T
             vRE2(0) = obj
             Return vRE2
@@ -610,8 +610,9 @@ FNext2:
             While tempO > Offset
                 tempO -= 1
                 ' Here We have maximum value - addition for 'Length', where rand number 
-                ' generated in range from 0 <= value < 1 (length is positive!)
-                Dim n As Integer = CInt(Offset + Consts.Rng.qi() * (tempO - Offset)) ' Casting from Double
+                ' generated in range from 0 <= value < 1 (length is positive!), truncated so that
+                ' every index from Offset to tempO is equally likely
+                Dim n As Integer = CInt(Int(Offset + Consts.Rng.qi() * (tempO - Offset + 1))) ' Casting from Double
                 Dim O As T = tSrc(tempO)
                 tSrc(tempO) = tSrc(n)
                 tSrc(n) = O

@@ -19,7 +19,7 @@ Friend Module GL
     End Function
     Friend Function A(Of T)(ByVal propertyName As String, ByVal typeName As String, Optional ByVal assemblyName As String = Nothing, Optional ByVal keyToken As String = Nothing, Optional ByVal version As Integer = 2) As T
         ' The type must resolve, and the property must be public and static.
-        Dim ownerType As Type = A(typeName, assemblyName, keyToken, 2)
+        Dim ownerType As Type = A(typeName, assemblyName, keyToken, version)
         Return CType(ownerType.GetProperty(propertyName, Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.GetProperty).GetValue(Nothing, Nothing), T)
     End Function
     Friend Function A(ByVal typeName As String, Optional ByVal assemblyName As String = Nothing, Optional ByVal keyToken As String = Nothing, Optional ByVal version As Integer = 2) As Type

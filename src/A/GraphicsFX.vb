@@ -44,8 +44,8 @@ Namespace A
             HidpiScalingH = 1
             ' A major version of 6 or above on the NT platform means Vista or later.
             IsVistaOrHigher = Environment.OSVersion.Platform = PlatformID.Win32NT AndAlso Environment.OSVersion.Version.Major >= 6
-            IsWin7OrHigher = Environment.OSVersion.Version.Major >= 6 AndAlso Environment.OSVersion.Version.Minor > 0
-            IsWin8OrHigher = Environment.OSVersion.Version.Major >= 6 AndAlso Environment.OSVersion.Version.Minor > 1
+            IsWin7OrHigher = Environment.OSVersion.Version >= New Version(6, 1)
+            IsWin8OrHigher = Environment.OSVersion.Version >= New Version(6, 2)
 
             ' Read once at startup. A process running under a filtered UAC token reports False
             ' even for a member of Administrators.
@@ -63,7 +63,9 @@ Namespace A
             ' This call runs before the font flags below are reset, so whatever its scan records
             ' is cleared and the next call scans the installed families again. It can also save
             ' the settings if it had to change the chosen font.
-            DefaultFontFamilyName = GetMonospaceFont(-1).FontFamily.Name
+            Using defaultFont As Font = GetMonospaceFont(-1)
+                DefaultFontFamilyName = defaultFont.FontFamily.Name
+            End Using
 
             ' Configuration for pre-assigned monospace fonts
             MonospaceFont0Avail = False
@@ -102,6 +104,7 @@ Namespace A
             ' Input Stream
             Dim r As Byte()
             Using resStream As IO.Stream = If(asm Is Nothing, AppAsm, asm).GetManifestResourceStream(resName)
+                If resStream Is Nothing Then Return New Byte() {}
                 ' The upper bound is Length - 1, so a zero-length resource gives an empty array.
                 ReDim r(CInt(resStream.Length - 1))
                 resStream.Read(r, 0, r.Length)

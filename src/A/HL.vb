@@ -61,12 +61,12 @@ Friend NotInheritable Class HL
         stateX = stateY
         stateY = stateZ
         stateZ = stateW
+        stateW = stateW Xor stateW >> 19 Xor (temp Xor temp >> 8)
         ' A maxValue of 0 or 1 always returns 0.
         If maxValue < 2 Then Return 0
-        ' Scales [0, 1) by maxValue - 1 and rounds, so maxValue 10 gives results from 0 to 9.
-        maxValue -= 1
-        stateW = stateW Xor stateW >> 19 Xor (temp Xor temp >> 8)
-        Return CInt(((4.656612873077393E-10) * (Integer.MaxValue And stateW) * maxValue))
+        ' Scales [0, 1) by maxValue and truncates, so maxValue 10 gives results from 0 to 9, each
+        ' equally likely.
+        Return CInt(Int((4.656612873077393E-10) * (Integer.MaxValue And stateW) * maxValue))
     End Function
     Friend Function B(ByVal minValue As Integer, ByVal maxValue As Integer) As Integer
         If minValue > maxValue Then Throw New ArgumentOutOfRangeException(GN.A(26682), maxValue, GN.A(26748))
@@ -75,11 +75,11 @@ Friend NotInheritable Class HL
         stateY = stateZ
         stateZ = stateW
         stateW = stateW Xor stateW >> 19 Xor (temp Xor temp >> 8)
-        ' For minValue 5 and maxValue 10, range is 4 and results run from 5 to 9. When maxValue -
-        ' minValue is 1 or less, minValue is returned.
-        Dim range As Integer = maxValue - minValue - 1
+        ' For minValue 5 and maxValue 10, range is 5 and results run from 5 to 9, each equally
+        ' likely. When maxValue - minValue is 1 or less, minValue is returned.
+        Dim range As Integer = maxValue - minValue
         If range < 1 Then Return minValue
-        Return minValue + CInt(((4.656612873077393E-10) * (Integer.MaxValue And stateW) * range))
+        Return minValue + CInt(Int((4.656612873077393E-10) * (Integer.MaxValue And stateW) * range))
     End Function
     Friend Function qi() As Double
         Dim temp As Integer = stateX Xor stateX << 11

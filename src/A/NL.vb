@@ -41,6 +41,7 @@ Module NL
 
         ' Get the description value.
         Dim fieldInfo As Reflection.FieldInfo = enumType.GetField(value.ToString())
+        If fieldInfo Is Nothing Then Return value.ToString()
         Dim attributes As DescriptionAttribute() = TryCast(fieldInfo.GetCustomAttributes(GetType(DescriptionAttribute), False), DescriptionAttribute())
 
         ' Return it, if it exists; otherwise return the ToString() the value.

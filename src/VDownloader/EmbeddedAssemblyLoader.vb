@@ -70,7 +70,7 @@ Friend NotInheritable Class EmbeddedAssemblyLoader
 
             If wantedAssembly.StartsWith(requestedName) Then
 
-                loadedAssembly = TryCast(s_LoadedAssemblies(wantedAssembly), Assembly)
+                loadedAssembly = TryCast(s_LoadedAssemblies(requestedName), Assembly)
 
                 If Not loadedAssembly Is Nothing Then
 
@@ -95,6 +95,7 @@ Friend NotInheritable Class EmbeddedAssemblyLoader
 
                 Dim assemblyStream As Stream = executingAssembly.GetManifestResourceStream(manifestResourceName)
                 Dim assemblyData As Byte() = EmbeddedResourceReader.ReadBytes(assemblyStream)
+                assemblyStream.Close()
                 Dim symbolData As Byte() = Nothing
 
                 ' Now check if we have a .PDB file in our Resource file
@@ -107,6 +108,7 @@ Friend NotInheritable Class EmbeddedAssemblyLoader
                             Dim p As Stream = executingAssembly.GetManifestResourceStream(pdbassembly)
 
                             symbolData = EmbeddedResourceReader.ReadBytes(p)
+                            p.Close()
                         End If
                     Next
                 Catch
