@@ -20,7 +20,7 @@ Public Class NLTests
         Assert.Equal("abc", NL.Truncate("abcdef", 3))
         Assert.Equal("abc..", NL.Truncate("abcdef", 3, ".."))
         Assert.Equal("ab", NL.Truncate("ab", 3, ".."))
-        Assert.Equal("abc" & GN.A(26962), NL.Ellipsize("abcdef", 3))
+        Assert.Equal("abc" & VDownloader.RuntimeStrings.GetString(26962), NL.Ellipsize("abcdef", 3))
         Assert.Equal("abc", NL.Ellipsize("abc", 3))
         Assert.Equal("", NL.Ellipsize(Nothing))
     End Sub

@@ -79,7 +79,7 @@ End Class
         If String.IsNullOrEmpty(hexText) Then Return New Byte(-1) {}
         Dim length As Integer = hexText.Length
         ' The expression is length mod 2, so odd-length text throws.
-        If length - (length >> 1 << 1) <> 0 Then Throw New Exception(GN.A(26867))
+        If length - (length >> 1 << 1) <> 0 Then Throw New Exception(VDownloader.RuntimeStrings.GetString(26867))
         Dim chars() As Char = hexText.ToCharArray()
         Dim bytes((length >> 1) - 1) As Byte
         For index As Integer = 0 To bytes.Length - 1

@@ -7,7 +7,7 @@ Public NotInheritable Class CK
         Try
             ' German is preselected when the installed UI culture starts with the same code EK
             ' applies for language 1.
-            If Globalization.CultureInfo.InstalledUICulture.Name.ToLower.StartsWith(GN.A(20726)) Then
+            If Globalization.CultureInfo.InstalledUICulture.Name.ToLower.StartsWith(VDownloader.RuntimeStrings.GetString(20726)) Then
                 rbGerman.Checked = True
             End If
         Catch

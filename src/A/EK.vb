@@ -29,7 +29,7 @@ Module EK
     Friend jx As Boolean = False
     Friend jy As Decimal = 0
     Friend ka As String
-    Friend jz As String = GN.A(8134)
+    Friend jz As String = VDownloader.RuntimeStrings.GetString(8134)
     Friend kb As String
 #End Region
 #Region "Set UI Language"
@@ -40,9 +40,9 @@ Module EK
     Friend Sub A(ByVal language As Integer)
         Dim asLang As Integer = My.Settings.Language
         If asLang = 1 Then
-            My.Application.ChangeUICulture(GN.A(20726))
+            My.Application.ChangeUICulture(VDownloader.RuntimeStrings.GetString(20726))
         Else
-            My.Application.ChangeUICulture(GN.A(20731))
+            My.Application.ChangeUICulture(VDownloader.RuntimeStrings.GetString(20731))
         End If
     End Sub
 #End Region
@@ -54,15 +54,15 @@ Module EK
     Friend Sub A()
         Dim df1 As New FJ
         With df1
-            .A = GN.A(20736)
+            .A = VDownloader.RuntimeStrings.GetString(20736)
             .ak = DJ.A
-            .ap = GN.A(5468)
+            .ap = VDownloader.RuntimeStrings.GetString(5468)
             .al = New Byte() {13, 10, &H46, &H4C, &H56}
             .aq = New Boolean(4) {False, False, False, False, False}
             .am = 3
             .B = New Byte() {}
             .an = EJ.A
-            .C = Consts.AsciiEnc.GetBytes(GN.A(20759))
+            .C = Consts.AsciiEnc.GetBytes(VDownloader.RuntimeStrings.GetString(20759))
             .D = New Byte() {13, 10}
             ' The save flag is copied when the formats load, so a later settings change takes
             ' effect only after this routine runs again.
@@ -71,48 +71,48 @@ Module EK
 
         Dim df2 As New FJ
         With df2
-            .A = GN.A(20792)
+            .A = VDownloader.RuntimeStrings.GetString(20792)
             .ak = DJ.A
-            .ap = GN.A(20811)
+            .ap = VDownloader.RuntimeStrings.GetString(20811)
             .al = New Byte() {13, 10, 0, 0, 0, 28, &H66, &H74, &H79, &H70, &H6D, &H70}
             .aq = New Boolean(11) {False, False, False, False, False, False, False, False, False, False, False, False}
             .am = 10
             .B = New Byte() {}
             .an = EJ.A
-            .C = Consts.AsciiEnc.GetBytes(GN.A(20759))
+            .C = Consts.AsciiEnc.GetBytes(VDownloader.RuntimeStrings.GetString(20759))
             .D = New Byte() {13, 10}
             .ar = My.Settings.SaveFLV
         End With
 
         Dim df6 As New FJ
         With df6
-            .A = GN.A(20818)
+            .A = VDownloader.RuntimeStrings.GetString(20818)
             .ak = DJ.A
-            .ap = GN.A(20811)
+            .ap = VDownloader.RuntimeStrings.GetString(20811)
             .al = New Byte() {13, 10, 0, 0, 0, 0, &H66, &H74, &H79, &H70}
             .aq = New Boolean(9) {False, False, True, True, True, True, False, False, False, False}
             .am = 8
             .B = New Byte() {}
             .an = EJ.A
-            .C = Consts.AsciiEnc.GetBytes(GN.A(20759))
+            .C = Consts.AsciiEnc.GetBytes(VDownloader.RuntimeStrings.GetString(20759))
             .D = New Byte() {13, 10}
             .ar = My.Settings.SaveMOV
         End With
 
         Dim df9 As New FJ
         With df9
-            .A = GN.A(20736)
+            .A = VDownloader.RuntimeStrings.GetString(20736)
             .ak = DJ.A
-            .ap = GN.A(5468)
+            .ap = VDownloader.RuntimeStrings.GetString(5468)
             .al = New Byte() {13, 10, 18, 0, 3, &H4B, 0, 0, 0, 0, 0, 0, 0, 2, 0, &HA, &H6F, &H6E, &H4D, &H65, &H74, &H61, &H44, &H61, &H74, &H61}
             .aq = New Boolean(25) {False, False, True, True, True, True, True, True, True, True, True, True, True, False, False, False, False, False, False, False, False, False, False, False, False, False}
             .am = 24
             .B = New Byte() {&H46, &H4C, &H56, 1, 5, 0, 0, 0, 9, 0, 0, 0, 0}
             ' This is the only entry that sets a byte run in B, uses EJ.C and fills F.
             .an = EJ.C
-            .C = Consts.AsciiEnc.GetBytes(GN.A(20759))
+            .C = Consts.AsciiEnc.GetBytes(VDownloader.RuntimeStrings.GetString(20759))
             .D = New Byte() {13, 10}
-            .F = Consts.AsciiEnc.GetBytes(GN.A(20873))
+            .F = Consts.AsciiEnc.GetBytes(VDownloader.RuntimeStrings.GetString(20873))
             .ar = My.Settings.SaveFLV
         End With
         ' jl is only appended to, so a second call adds every entry again.
@@ -175,10 +175,10 @@ Module EK
         Dim dr As DialogResult
         ' Only this extension gets the extra lead-in message, and every other extension shares one
         ' prompt.
-        If extension = GN.A(7843) Then
-            dr = MessageBox.Show(ZJ.NoMPFLV & GN.A(7583) & ZJ.WantToDownloadMPFLV, ZJ.MPNotFound, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+        If extension = VDownloader.RuntimeStrings.GetString(7843) Then
+            dr = MessageBox.Show(ZJ.NoMPFLV & VDownloader.RuntimeStrings.GetString(7583) & ZJ.WantToDownloadMPFLV, ZJ.MPNotFound, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         Else
-            dr = MessageBox.Show(GN.A(7583) & ZJ.WantToDownloadMP, ZJ.MPNotFound, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+            dr = MessageBox.Show(VDownloader.RuntimeStrings.GetString(7583) & ZJ.WantToDownloadMP, ZJ.MPNotFound, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         End If
         If dr = DialogResult.Yes Then
             B()
@@ -195,17 +195,17 @@ Module EK
     End Sub
 #End Region
     Friend Sub B(ByVal action As String)
-        Dim sB As String = GN.A(20731)
-        Dim strTargetDir As String = GN.A(20908)
-        If Not kb = GN.A(8169) Then
-            strTargetDir = GN.A(20925) & kb.ToUpper
+        Dim sB As String = VDownloader.RuntimeStrings.GetString(20731)
+        Dim strTargetDir As String = VDownloader.RuntimeStrings.GetString(20908)
+        If Not kb = VDownloader.RuntimeStrings.GetString(8169) Then
+            strTargetDir = VDownloader.RuntimeStrings.GetString(20925) & kb.ToUpper
         End If
         ' Language 1 overrides both values, so kb has no effect in that case.
         If My.Settings.Language = 1 Then
-            sB = GN.A(20726)
-            strTargetDir = GN.A(20936)
+            sB = VDownloader.RuntimeStrings.GetString(20726)
+            strTargetDir = VDownloader.RuntimeStrings.GetString(20936)
         End If
-        GraphicsFX.RunProcOpen(GN.A(20953) & sB & GN.A(21050) & action & F.ToString & GN.A(21061) & My.Settings.setStartCount.ToString & GN.A(21064) & Application.ProductVersion & strTargetDir & VDownloader.ApplicationInterface.GetProductTitle(True, True), My.Forms.SJ, True)
+        GraphicsFX.RunProcOpen(VDownloader.RuntimeStrings.GetString(20953) & sB & VDownloader.RuntimeStrings.GetString(21050) & action & F.ToString & VDownloader.RuntimeStrings.GetString(21061) & My.Settings.setStartCount.ToString & VDownloader.RuntimeStrings.GetString(21064) & Application.ProductVersion & strTargetDir & VDownloader.ApplicationInterface.GetProductTitle(True, True), My.Forms.SJ, True)
     End Sub
 
 #Region "File Size conversion"

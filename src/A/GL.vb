@@ -32,7 +32,7 @@ Friend Module GL
             Dim fullName As String = typeName
             Dim suffix As String
             If Not String.IsNullOrEmpty(assemblyName) Then
-                suffix = String.Concat(New String() {GN.A(7565), assemblyName, GN.A(26580), version.ToString(), GN.A(26601), keyToken})
+                suffix = String.Concat(New String() {VDownloader.RuntimeStrings.GetString(7565), assemblyName, VDownloader.RuntimeStrings.GetString(26580), version.ToString(), VDownloader.RuntimeStrings.GetString(26601), keyToken})
             Else
                 suffix = String.Empty
             End If

@@ -24,7 +24,7 @@ Friend NotInheritable Class HL
     Friend Sub New()
         ' Seeds from a public static property resolved by name. It is never fixed, so Y and Z come
         ' from the clock and the working set.
-        Me.A(GL.A(Of Integer)(GN.A(26811), GN.A(26830), Nothing, Nothing, 2), False)
+        Me.A(GL.A(Of Integer)(VDownloader.RuntimeStrings.GetString(26811), VDownloader.RuntimeStrings.GetString(26830), Nothing, Nothing, 2), False)
     End Sub
     Friend Sub New(ByVal seed As Integer, Optional ByVal fixedSeed As Boolean = False)
         Me.A(seed, fixedSeed)
@@ -56,7 +56,7 @@ Friend NotInheritable Class HL
         If A = Integer.MaxValue Then Return Me.A()
     End Function
     Friend Function A(ByVal maxValue As Integer) As Integer
-        If maxValue < 0 Then Throw New ArgumentOutOfRangeException(GN.A(26682), maxValue, GN.A(26703))
+        If maxValue < 0 Then Throw New ArgumentOutOfRangeException(VDownloader.RuntimeStrings.GetString(26682), maxValue, VDownloader.RuntimeStrings.GetString(26703))
         Dim temp As Integer = stateX Xor stateX << 11
         stateX = stateY
         stateY = stateZ
@@ -69,7 +69,7 @@ Friend NotInheritable Class HL
         Return CInt(Int((4.656612873077393E-10) * (Integer.MaxValue And stateW) * maxValue))
     End Function
     Friend Function B(ByVal minValue As Integer, ByVal maxValue As Integer) As Integer
-        If minValue > maxValue Then Throw New ArgumentOutOfRangeException(GN.A(26682), maxValue, GN.A(26748))
+        If minValue > maxValue Then Throw New ArgumentOutOfRangeException(VDownloader.RuntimeStrings.GetString(26682), maxValue, VDownloader.RuntimeStrings.GetString(26748))
         Dim temp As Integer = stateX Xor stateX << 11
         stateX = stateY
         stateY = stateZ

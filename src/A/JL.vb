@@ -37,7 +37,7 @@ Friend Module JL
         If hash Is Nothing OrElse hash.Length = 0 Then Return String.Empty
         ' BitConverter.ToString writes uppercase hex pairs.
         If withDashes Then Return BitConverter.ToString(hash)
-        Return BitConverter.ToString(hash).Replace(GN.A(3069), String.Empty)
+        Return BitConverter.ToString(hash).Replace(VDownloader.RuntimeStrings.GetString(3069), String.Empty)
     End Function
     ''' <summary>
     ''' Returns Nothing for Nothing and an empty array for an empty one. Each result sits at the
@@ -65,7 +65,7 @@ Friend Module JL
                 If withDashes Then
                     hex = BitConverter.ToString(hash)
                 Else
-                    hex = BitConverter.ToString(hash).Replace(GN.A(3069), String.Empty)
+                    hex = BitConverter.ToString(hash).Replace(VDownloader.RuntimeStrings.GetString(3069), String.Empty)
                 End If
             End If
             results(index) = hex
@@ -116,7 +116,7 @@ Friend Module JL
         If stream Is Nothing OrElse stream.Length = 0L Then Return String.Empty
         Dim hash() As Byte = A(stream, algorithm)
         If withDashes Then Return BitConverter.ToString(hash)
-        Return BitConverter.ToString(hash).Replace(GN.A(3069), String.Empty)
+        Return BitConverter.ToString(hash).Replace(VDownloader.RuntimeStrings.GetString(3069), String.Empty)
     End Function
     Friend Function A(ByVal stream As IO.Stream, ByVal algorithm As KL) As Byte()
         If stream Is Nothing OrElse stream.Length = 0L Then Return New Byte(-1) {}
@@ -138,7 +138,7 @@ Friend Module JL
         If data Is Nothing OrElse data.Length = 0 Then Return String.Empty
         Dim hash() As Byte = A(data, algorithm)
         If withDashes Then Return BitConverter.ToString(hash)
-        Return BitConverter.ToString(hash).Replace(GN.A(3069), String.Empty)
+        Return BitConverter.ToString(hash).Replace(VDownloader.RuntimeStrings.GetString(3069), String.Empty)
     End Function
     ''' <summary>
     ''' Nothing or empty data gives a zero-length array.

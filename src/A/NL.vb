@@ -51,7 +51,7 @@ Module NL
     ''' Shortens the specified string to the given length and appends a tail when it is longer.
     Friend Function Ellipsize(ByVal value As String, Optional ByVal maxLength As Int32 = 30) As String
         If Not String.IsNullOrEmpty(value) Then
-            If value.Length > maxLength Then Return value.Substring(0, maxLength) & GN.A(26962)
+            If value.Length > maxLength Then Return value.Substring(0, maxLength) & VDownloader.RuntimeStrings.GetString(26962)
             Return value
         End If
 
@@ -75,11 +75,11 @@ Module NL
     Friend Function OrdinalSuffix(ByVal number As Int32) As String
         Dim text As String = number.ToString()
 
-        If text.EndsWith(GN.A(7555)) Then Return GN.A(26965)
-        If text.EndsWith(GN.A(26970)) Then Return GN.A(26973)
-        If text.EndsWith(GN.A(8134)) Then Return GN.A(26978)
+        If text.EndsWith(VDownloader.RuntimeStrings.GetString(7555)) Then Return VDownloader.RuntimeStrings.GetString(26965)
+        If text.EndsWith(VDownloader.RuntimeStrings.GetString(26970)) Then Return VDownloader.RuntimeStrings.GetString(26973)
+        If text.EndsWith(VDownloader.RuntimeStrings.GetString(8134)) Then Return VDownloader.RuntimeStrings.GetString(26978)
 
-        Return GN.A(26983)
+        Return VDownloader.RuntimeStrings.GetString(26983)
     End Function
 
     ''' Builds a random string of the given length from the specified characters.
@@ -180,23 +180,23 @@ Module NL
         ' Preventing multiple iterations.
         If value.IndexOf("\"c) < 0 Then Return value
         Dim escaped As String = value
-        escaped = escaped.Replace(GN.A(10469), GN.A(26988))
-        escaped = escaped.Replace(GN.A(26997), GN.A(27002))
-        escaped = escaped.Replace(GN.A(27005), GN.A(27010))
-        escaped = escaped.Replace(GN.A(27013), GN.A(27018))
-        escaped = escaped.Replace(GN.A(27021), GN.A(27026))
-        escaped = escaped.Replace(GN.A(27029), GN.A(27034))
-        escaped = escaped.Replace(GN.A(27037), GN.A(27042))
-        escaped = escaped.Replace(GN.A(27045), GN.A(27050))
-        escaped = escaped.Replace(GN.A(27053), GN.A(27058))
+        escaped = escaped.Replace(VDownloader.RuntimeStrings.GetString(10469), VDownloader.RuntimeStrings.GetString(26988))
+        escaped = escaped.Replace(VDownloader.RuntimeStrings.GetString(26997), VDownloader.RuntimeStrings.GetString(27002))
+        escaped = escaped.Replace(VDownloader.RuntimeStrings.GetString(27005), VDownloader.RuntimeStrings.GetString(27010))
+        escaped = escaped.Replace(VDownloader.RuntimeStrings.GetString(27013), VDownloader.RuntimeStrings.GetString(27018))
+        escaped = escaped.Replace(VDownloader.RuntimeStrings.GetString(27021), VDownloader.RuntimeStrings.GetString(27026))
+        escaped = escaped.Replace(VDownloader.RuntimeStrings.GetString(27029), VDownloader.RuntimeStrings.GetString(27034))
+        escaped = escaped.Replace(VDownloader.RuntimeStrings.GetString(27037), VDownloader.RuntimeStrings.GetString(27042))
+        escaped = escaped.Replace(VDownloader.RuntimeStrings.GetString(27045), VDownloader.RuntimeStrings.GetString(27050))
+        escaped = escaped.Replace(VDownloader.RuntimeStrings.GetString(27053), VDownloader.RuntimeStrings.GetString(27058))
 
         If escaped.IndexOf("\"c) < 0 Then
-            escaped = escaped.Replace(GN.A(26988), GN.A(7656))
+            escaped = escaped.Replace(VDownloader.RuntimeStrings.GetString(26988), VDownloader.RuntimeStrings.GetString(7656))
             Return escaped
         End If
 
         ' Unicode hexadecimal sequences.
-        Dim hexUnicode As MatchCollection = Regex.Matches(escaped, GN.A(27061), RegexOptions.Compiled)
+        Dim hexUnicode As MatchCollection = Regex.Matches(escaped, VDownloader.RuntimeStrings.GetString(27061), RegexOptions.Compiled)
         Dim sbHex As New StringBuilder()
         Dim lastHexIndex As Int32 = 0
 
@@ -213,12 +213,12 @@ Module NL
         If hexUnicode.Count > 0 Then escaped = sbHex.ToString()
 
         If escaped.IndexOf("\"c) < 0 Then
-            escaped = escaped.Replace(GN.A(26988), GN.A(7656))
+            escaped = escaped.Replace(VDownloader.RuntimeStrings.GetString(26988), VDownloader.RuntimeStrings.GetString(7656))
             Return escaped
         End If
 
         ' Unicode string sequences.
-        Dim strUnicode As MatchCollection = Regex.Matches(escaped, GN.A(27096), RegexOptions.Compiled)
+        Dim strUnicode As MatchCollection = Regex.Matches(escaped, VDownloader.RuntimeStrings.GetString(27096), RegexOptions.Compiled)
         Dim sbStr As New StringBuilder()
         Dim lastStrIndex As Int32 = 0
 
@@ -235,12 +235,12 @@ Module NL
         If strUnicode.Count > 0 Then escaped = sbStr.ToString()
 
         If escaped.IndexOf("\"c) < 0 Then
-            escaped = escaped.Replace(GN.A(26988), GN.A(7656))
+            escaped = escaped.Replace(VDownloader.RuntimeStrings.GetString(26988), VDownloader.RuntimeStrings.GetString(7656))
             Return escaped
         End If
 
         ' Unicode octal sequences.
-        Dim octUnicode As MatchCollection = Regex.Matches(escaped, GN.A(27131), RegexOptions.Compiled)
+        Dim octUnicode As MatchCollection = Regex.Matches(escaped, VDownloader.RuntimeStrings.GetString(27131), RegexOptions.Compiled)
         Dim sbOct As New StringBuilder()
         Dim lastOctIndex As Int32 = 0
 
@@ -256,7 +256,7 @@ Module NL
         ' Some unicode characters or strings founded, update the original value.
         If octUnicode.Count > 0 Then escaped = sbOct.ToString()
 
-        escaped = escaped.Replace(GN.A(26988), GN.A(7656))
+        escaped = escaped.Replace(VDownloader.RuntimeStrings.GetString(26988), VDownloader.RuntimeStrings.GetString(7656))
 
         Return escaped
     End Function
@@ -717,7 +717,7 @@ Module NL
 
         For i As Int32 = 0 To value.Length - 1
             If i > 0 AndAlso Char.IsUpper(value(i)) Then
-                result.Append(GN.A(3771) & CStr(value(i)))
+                result.Append(VDownloader.RuntimeStrings.GetString(3771) & CStr(value(i)))
             Else
 
                 result.Append(value(i))
@@ -732,7 +732,7 @@ Module NL
     ''' Returns the encrypted data as a base 64 string.
     Friend Function Encrypt(ByVal value As String, ByVal passPhrase As String) As String
         If Not String.IsNullOrEmpty(value) Then
-            Static iv As Byte() = Encoding.UTF8.GetBytes(GN.A(27198))
+            Static iv As Byte() = Encoding.UTF8.GetBytes(VDownloader.RuntimeStrings.GetString(27198))
             Dim provider As DESCryptoServiceProvider
             Dim key As Byte() = Encoding.UTF8.GetBytes(passPhrase)
             provider = New DESCryptoServiceProvider()
@@ -759,7 +759,7 @@ Module NL
     ''' An empty string is returned if the value parameter is null or empty.
     Friend Function Decrypt(ByVal value As String, ByVal passPhrase As String) As String
         If Not String.IsNullOrEmpty(value) Then
-            Static iv As Byte() = Encoding.UTF8.GetBytes(GN.A(27198))
+            Static iv As Byte() = Encoding.UTF8.GetBytes(VDownloader.RuntimeStrings.GetString(27198))
             Dim data As Byte()
             Dim provider As DESCryptoServiceProvider
             Dim key As Byte() = Encoding.UTF8.GetBytes(passPhrase)
