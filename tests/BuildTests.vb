@@ -28,7 +28,7 @@ Public Class BuildTests
 
     <Fact>
     Public Sub SharedGeneratorDrawsFractionsBelowOne()
-        Dim draws As Double() = Enumerable.Range(0, 200).Select(Function(i) Consts.Rng.qi()).ToArray()
+        Dim draws As Double() = Enumerable.Range(0, 200).Select(Function(i) Consts.Rng.Rand()).ToArray()
         Assert.All(draws, Sub(d) Assert.InRange(d, 0.0, 0.9999999999))
         Assert.True(draws.Distinct().Count() > 150)
     End Sub

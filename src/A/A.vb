@@ -44,7 +44,7 @@ End Class
             ' (parts still to fill), leaving room for the later parts. Downward subtracts at most
             ' share - 1, so the part stays at least 1. For the last part share equals total, so
             ' upward adds 0.
-            Dim part As Integer = share + If(Consts.Rng.qk(), Consts.Rng.B(0, total - share - minPart * (parts - index - 1)), -1 * Consts.Rng.B(0, share))
+            Dim part As Integer = share + If(Consts.Rng.NextBool(), Consts.Rng.NextInt(0, total - share - minPart * (parts - index - 1)), -1 * Consts.Rng.NextInt(0, share))
             If part < minPart Then part = minPart
             result(index) = part
             total -= part
@@ -60,8 +60,8 @@ End Class
             End If
             total -= extra * parts
             If total > 0 Then
-                ' B(0, Length) yields 0 to Length - 1, always a valid index.
-                result(Consts.Rng.B(0, result.Length)) += total
+                ' NextInt(0, Length) yields 0 to Length - 1, always a valid index.
+                result(Consts.Rng.NextInt(0, result.Length)) += total
             End If
         End If
         Return result

@@ -612,7 +612,7 @@ FNext2:
                 ' Here We have maximum value - addition for 'Length', where rand number 
                 ' generated in range from 0 <= value < 1 (length is positive!), truncated so that
                 ' every index from Offset to tempO is equally likely
-                Dim n As Integer = CInt(Int(Offset + Consts.Rng.qi() * (tempO - Offset + 1))) ' Casting from Double
+                Dim n As Integer = CInt(Int(Offset + Consts.Rng.Rand() * (tempO - Offset + 1))) ' Casting from Double
                 Dim O As T = tSrc(tempO)
                 tSrc(tempO) = tSrc(n)
                 tSrc(n) = O

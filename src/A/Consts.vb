@@ -55,7 +55,7 @@ Namespace A
         ''' <summary>
         ''' A single shared instance; Shuffle draws from it.
         ''' </summary>
-        Friend Rng As New HL(Environment.TickCount)
+        Friend Rng As New Randomizer(Environment.TickCount)
         ''' <summary>
         ''' Holds 256 entries in 16 rows of 16.
         ''' </summary>

@@ -90,7 +90,7 @@ Module NL
         Dim res As New StringBuilder()
 
         For i As Int32 = 1 To length
-            res.Append(charArray(Consts.Rng.A(count)))
+            res.Append(charArray(Consts.Rng.NextInt(count)))
         Next
 
         Return res.ToString()

@@ -3,7 +3,7 @@ Namespace A
 ''' Xorshift generator over four 32-bit state words. Each draw shifts X to Y to Z to W and computes
 ''' a new W from the old X and W.
 ''' </summary>
-Friend NotInheritable Class HL
+Friend NotInheritable Class Randomizer
 
     ''' <summary>
     ''' Equals 1/2^31, so any value from 0 to Integer.MaxValue maps into [0, 1), and
@@ -24,26 +24,26 @@ Friend NotInheritable Class HL
     Friend Sub New()
         ' Seeds from a public static property resolved by name. It is never fixed, so Y and Z come
         ' from the clock and the working set.
-        Me.A(GL.A(Of Integer)(VDownloader.RuntimeStrings.GetString(26811), VDownloader.RuntimeStrings.GetString(26830), Nothing, Nothing, 2), False)
+        Me.Reseed(GL.A(Of Integer)(VDownloader.RuntimeStrings.GetString(26811), VDownloader.RuntimeStrings.GetString(26830), Nothing, Nothing, 2), False)
     End Sub
     Friend Sub New(ByVal seed As Integer, Optional ByVal fixedSeed As Boolean = False)
-        Me.A(seed, fixedSeed)
+        Me.Reseed(seed, fixedSeed)
     End Sub
-    Friend Sub A(ByVal seed As Integer, Optional ByVal fixedSeed As Boolean = False)
+    Friend Sub Reseed(ByVal seed As Integer, Optional ByVal fixedSeed As Boolean = False)
         stateX = seed
         ' With fixedSeed the same seed always yields the same sequence. Otherwise Y and Z change
         ' from run to run.
         If fixedSeed Then
-            stateY = 842502087
-            stateZ = 1579807591
+            stateY = SeedY
+            stateZ = SeedZ
         Else
             ' Takes bytes 2 to 5 of the 8-byte tick count.
             stateY = BitConverter.ToInt32(BitConverter.GetBytes(DateTime.UtcNow.Ticks), 2)
             stateZ = BitConverter.ToInt32(BitConverter.GetBytes(Environment.WorkingSet), 0)
         End If
-        stateW = 13
+        stateW = SeedW
     End Sub
-    Friend Function A() As Integer
+    Friend Function NextInt() As Integer
         Dim temp As Integer = stateX Xor stateX << 11
         stateX = stateY
         stateY = stateZ
@@ -51,11 +51,11 @@ Friend NotInheritable Class HL
         ' On Integer, >> is an arithmetic shift that copies the sign bit. Every sequence depends
         ' on this, so moving the state to UInteger would change fixed-seed output.
         stateW = stateW Xor stateW >> 19 Xor (temp Xor temp >> 8)
-        A = (stateW And Integer.MaxValue)
+        NextInt = (stateW And Integer.MaxValue)
         ' Draws again on Integer.MaxValue, so the result runs from 0 to Integer.MaxValue - 1.
-        If A = Integer.MaxValue Then Return Me.A()
+        If NextInt = Integer.MaxValue Then Return Me.NextInt()
     End Function
-    Friend Function A(ByVal maxValue As Integer) As Integer
+    Friend Function NextInt(ByVal maxValue As Integer) As Integer
         If maxValue < 0 Then Throw New ArgumentOutOfRangeException(VDownloader.RuntimeStrings.GetString(26682), maxValue, VDownloader.RuntimeStrings.GetString(26703))
         Dim temp As Integer = stateX Xor stateX << 11
         stateX = stateY
@@ -66,9 +66,9 @@ Friend NotInheritable Class HL
         If maxValue < 2 Then Return 0
         ' Scales [0, 1) by maxValue and truncates, so maxValue 10 gives results from 0 to 9, each
         ' equally likely.
-        Return CInt(Int((4.656612873077393E-10) * (Integer.MaxValue And stateW) * maxValue))
+        Return CInt(Int(IntToUnit * (Integer.MaxValue And stateW) * maxValue))
     End Function
-    Friend Function B(ByVal minValue As Integer, ByVal maxValue As Integer) As Integer
+    Friend Function NextInt(ByVal minValue As Integer, ByVal maxValue As Integer) As Integer
         If minValue > maxValue Then Throw New ArgumentOutOfRangeException(VDownloader.RuntimeStrings.GetString(26682), maxValue, VDownloader.RuntimeStrings.GetString(26748))
         Dim temp As Integer = stateX Xor stateX << 11
         stateX = stateY
@@ -79,17 +79,17 @@ Friend NotInheritable Class HL
         ' likely. When maxValue - minValue is 1 or less, minValue is returned.
         Dim range As Integer = maxValue - minValue
         If range < 1 Then Return minValue
-        Return minValue + CInt(Int((4.656612873077393E-10) * (Integer.MaxValue And stateW) * range))
+        Return minValue + CInt(Int(IntToUnit * (Integer.MaxValue And stateW) * range))
     End Function
-    Friend Function qi() As Double
+    Friend Function Rand() As Double
         Dim temp As Integer = stateX Xor stateX << 11
         stateX = stateY
         stateY = stateZ
         stateZ = stateW
         stateW = stateW Xor stateW >> 19 Xor (temp Xor temp >> 8)
-        Return ((4.656612873077393E-10) * (Integer.MaxValue And stateW))
+        Return (IntToUnit * (Integer.MaxValue And stateW))
     End Function
-    Friend Sub A(ByVal buffer() As Byte)
+    Friend Sub NextBytes(ByVal buffer() As Byte)
         Dim x As Integer = stateX
         Dim y As Integer = stateY
         Dim z As Integer = stateZ
@@ -142,7 +142,7 @@ Friend NotInheritable Class HL
         stateZ = z
         stateW = w
     End Sub
-    Friend Function qj() As UInteger
+    Friend Function NextUInt() As UInteger
         Dim temp As Integer = stateX Xor stateX << 11
         stateX = stateY
         stateY = stateZ
@@ -152,20 +152,20 @@ Friend NotInheritable Class HL
         ' CUInt does not overflow.
         Return CUInt(stateW And &HFFFFFFFFL)
     End Function
-    Friend Function C() As Integer
+    Friend Function NextIntInclusive() As Integer
         Dim temp As Integer = stateX Xor stateX << 11
         stateX = stateY
         stateY = stateZ
         stateZ = stateW
         stateW = stateW Xor stateW >> 19 Xor (temp Xor temp >> 8)
-        ' Unlike A(), this can return Integer.MaxValue.
+        ' Unlike NextInt(), this can return Integer.MaxValue.
         Return Integer.MaxValue And stateW
     End Function
     ''' <summary>
     ''' One draw supplies 32 results. The mask walks from the sign bit down to bit 0, then the next
     ''' call draws again. The initial mask of 1 forces a draw on the first call.
     ''' </summary>
-    Friend Function qk() As Boolean
+    Friend Function NextBool() As Boolean
         If boolMask = 1 Then
             Dim temp As Integer = stateX Xor stateX << 11
             stateX = stateY
