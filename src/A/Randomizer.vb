@@ -24,7 +24,7 @@ Friend NotInheritable Class Randomizer
     Friend Sub New()
         ' Seeds from a public static property resolved by name. It is never fixed, so Y and Z come
         ' from the clock and the working set.
-        Me.Reseed(GL.A(Of Integer)(VDownloader.RuntimeStrings.GetString(26811), VDownloader.RuntimeStrings.GetString(26830), Nothing, Nothing, 2), False)
+        Me.Reseed(ReflectionHelper.GetStaticProperty(Of Integer)(VDownloader.RuntimeStrings.GetString(26811), VDownloader.RuntimeStrings.GetString(26830), Nothing, Nothing, 2), False)
     End Sub
     Friend Sub New(ByVal seed As Integer, Optional ByVal fixedSeed As Boolean = False)
         Me.Reseed(seed, fixedSeed)
