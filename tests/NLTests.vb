@@ -102,7 +102,7 @@ Public Class NLTests
 
     <Fact>
     Public Sub EnumDescriptionsFallBackToTheName()
-        Assert.Equal("SHA2-256", NL.GetDescription(KL.C))
+        Assert.Equal("SHA2-256", NL.GetDescription(HashAlgorithmKind.SHA256))
         Assert.Equal("Batch File Manager", NL.GetDescription(MK.AB))
         Assert.Equal("D", NL.GetDescription(ML.D))
     End Sub

@@ -51,19 +51,19 @@ End Enum
 ''' <summary>
 ''' Values are pinned 0 to 5. Each Description gives that algorithm's name.
 ''' </summary>
-Public Enum KL As Integer
+Public Enum HashAlgorithmKind As Integer
 
-    <System.ComponentModel.Description("MD5")> A = 0
+    <System.ComponentModel.Description("MD5")> MD5 = 0
 
-    <System.ComponentModel.Description("SHA1")> B = 1
+    <System.ComponentModel.Description("SHA1")> SHA1 = 1
 
-    <System.ComponentModel.Description("SHA2-256")> C = 2
+    <System.ComponentModel.Description("SHA2-256")> SHA256 = 2
 
-    <System.ComponentModel.Description("SHA2-384")> D = 3
+    <System.ComponentModel.Description("SHA2-384")> SHA384 = 3
 
-    <System.ComponentModel.Description("SHA2-512")> E = 4
+    <System.ComponentModel.Description("SHA2-512")> SHA512 = 4
 
-    <System.ComponentModel.Description("RIPEMD-160")> F = 5
+    <System.ComponentModel.Description("RIPEMD-160")> RIPEMD160 = 5
 
 End Enum
 

@@ -1,28 +1,28 @@
 Namespace A
-Friend Module JL
+Friend Module HashHelper
     Private md5Hasher As Security.Cryptography.HashAlgorithm, sha1Hasher As Security.Cryptography.HashAlgorithm, sha256Hasher As Security.Cryptography.HashAlgorithm, sha384Hasher As Security.Cryptography.HashAlgorithm, sha512Hasher As Security.Cryptography.HashAlgorithm, ripemd160Hasher As Security.Cryptography.HashAlgorithm, extraHasher1 As Security.Cryptography.HashAlgorithm, extraHasher2 As Security.Cryptography.HashAlgorithm
     ''' <summary>
     ''' Creates one instance per algorithm on first use and reuses it, so every caller shares that
-    ''' object. KL values not listed return Nothing.
+    ''' object. Other HashAlgorithmKind values return Nothing.
     ''' </summary>
-    Friend Function A(ByVal algorithm As KL) As Security.Cryptography.HashAlgorithm
+    Friend Function GetHasher(ByVal algorithm As HashAlgorithmKind) As Security.Cryptography.HashAlgorithm
         Select Case algorithm
-            Case KL.A
+            Case HashAlgorithmKind.MD5
                 If md5Hasher Is Nothing Then md5Hasher = New Security.Cryptography.MD5CryptoServiceProvider()
                 Return md5Hasher
-            Case KL.B
+            Case HashAlgorithmKind.SHA1
                 If sha1Hasher Is Nothing Then sha1Hasher = New Security.Cryptography.SHA1Managed()
                 Return sha1Hasher
-            Case KL.C
+            Case HashAlgorithmKind.SHA256
                 If sha256Hasher Is Nothing Then sha256Hasher = New Security.Cryptography.SHA256Managed()
                 Return sha256Hasher
-            Case KL.D
+            Case HashAlgorithmKind.SHA384
                 If sha384Hasher Is Nothing Then sha384Hasher = New Security.Cryptography.SHA384Managed()
                 Return sha384Hasher
-            Case KL.E
+            Case HashAlgorithmKind.SHA512
                 If sha512Hasher Is Nothing Then sha512Hasher = New Security.Cryptography.SHA512Managed()
                 Return sha512Hasher
-            Case KL.F
+            Case HashAlgorithmKind.RIPEMD160
                 If ripemd160Hasher Is Nothing Then ripemd160Hasher = New Security.Cryptography.RIPEMD160Managed()
                 Return ripemd160Hasher
         End Select
@@ -32,8 +32,8 @@ Friend Module JL
     ''' <summary>
     ''' Nothing or empty text gives an empty string, not the hash of zero bytes.
     ''' </summary>
-    Friend Function A(ByVal text As String, ByVal algorithm As KL, ByVal encoding As Text.Encoding, Optional ByVal withDashes As Boolean = False) As String
-        Dim hash() As Byte = A(text, algorithm, encoding)
+    Friend Function ComputeHashHex(ByVal text As String, ByVal algorithm As HashAlgorithmKind, ByVal encoding As Text.Encoding, Optional ByVal withDashes As Boolean = False) As String
+        Dim hash() As Byte = ComputeHash(text, algorithm, encoding)
         If hash Is Nothing OrElse hash.Length = 0 Then Return String.Empty
         ' BitConverter.ToString writes uppercase hex pairs.
         If withDashes Then Return BitConverter.ToString(hash)
@@ -43,10 +43,10 @@ Friend Module JL
     ''' Returns Nothing for Nothing and an empty array for an empty one. Each result sits at the
     ''' same index as its input, and Nothing or empty items give an empty string.
     ''' </summary>
-    Friend Function B(ByVal texts() As String, ByVal algorithm As KL, ByVal encoding As Text.Encoding, Optional ByVal withDashes As Boolean = False) As String()
+    Friend Function ComputeHashHex(ByVal texts() As String, ByVal algorithm As HashAlgorithmKind, ByVal encoding As Text.Encoding, Optional ByVal withDashes As Boolean = False) As String()
         If texts Is Nothing Then Return Nothing
         If texts.Length = 0 Then Return New String(-1) {}
-        Dim hasher As Security.Cryptography.HashAlgorithm = A(algorithm)
+        Dim hasher As Security.Cryptography.HashAlgorithm = GetHasher(algorithm)
         Dim results(texts.Length - 1) As String
         Dim startIndex As Integer = 0
         Dim lastIndex As Integer = texts.Length - 1
@@ -79,18 +79,18 @@ Friend Module JL
     ''' Empty input gives a zero-length array rather than a hash, and the string overloads test for
     ''' that Length of 0.
     ''' </summary>
-    Friend Function A(ByVal text As String, ByVal algorithm As KL, ByVal encoding As Text.Encoding) As Byte()
+    Friend Function ComputeHash(ByVal text As String, ByVal algorithm As HashAlgorithmKind, ByVal encoding As Text.Encoding) As Byte()
         If String.IsNullOrEmpty(text) Then Return New Byte(-1) {}
-        Dim hasher As Security.Cryptography.HashAlgorithm = A(algorithm)
+        Dim hasher As Security.Cryptography.HashAlgorithm = GetHasher(algorithm)
         Return hasher.ComputeHash(encoding.GetBytes(text))
     End Function
     ''' <summary>
     ''' Results keep the input indexes. Nothing or empty items give zero-length arrays.
     ''' </summary>
-    Friend Function A(ByVal texts() As String, ByVal algorithm As KL, ByVal encoding As Text.Encoding) As Byte()()
+    Friend Function ComputeHash(ByVal texts() As String, ByVal algorithm As HashAlgorithmKind, ByVal encoding As Text.Encoding) As Byte()()
         If texts Is Nothing Then Return Nothing
         If texts.Length = 0 Then Return New Byte(-1)() {}
-        Dim hasher As Security.Cryptography.HashAlgorithm = A(algorithm)
+        Dim hasher As Security.Cryptography.HashAlgorithm = GetHasher(algorithm)
         Dim results(texts.Length - 1)() As Byte
         Dim startIndex As Integer = 0
         Dim lastIndex As Integer = texts.Length - 1
@@ -112,13 +112,13 @@ Friend Module JL
     ''' Reads Length, so the stream must support seeking. A stream that is Nothing or empty gives an
     ''' empty string.
     ''' </summary>
-    Friend Function A(ByVal stream As IO.Stream, ByVal algorithm As KL, ByVal withDashes As Boolean) As String
+    Friend Function ComputeHashHex(ByVal stream As IO.Stream, ByVal algorithm As HashAlgorithmKind, ByVal withDashes As Boolean) As String
         If stream Is Nothing OrElse stream.Length = 0L Then Return String.Empty
-        Dim hash() As Byte = A(stream, algorithm)
+        Dim hash() As Byte = ComputeHash(stream, algorithm)
         If withDashes Then Return BitConverter.ToString(hash)
         Return BitConverter.ToString(hash).Replace(VDownloader.RuntimeStrings.GetString(3069), String.Empty)
     End Function
-    Friend Function A(ByVal stream As IO.Stream, ByVal algorithm As KL) As Byte()
+    Friend Function ComputeHash(ByVal stream As IO.Stream, ByVal algorithm As HashAlgorithmKind) As Byte()
         If stream Is Nothing OrElse stream.Length = 0L Then Return New Byte(-1) {}
         Dim hash() As Byte
         Dim hasher As Security.Cryptography.HashAlgorithm
@@ -126,7 +126,7 @@ Friend Module JL
         ' stream that started at 0 is left wherever ComputeHash stopped reading.
         Dim position As Long = stream.Position
         If position > 0L Then stream.Position = 0L
-        hasher = A(algorithm)
+        hasher = GetHasher(algorithm)
         hash = hasher.ComputeHash(stream)
         If position > 0L Then stream.Position = position
         Return hash
@@ -134,18 +134,18 @@ Friend Module JL
     ''' <summary>
     ''' Nothing or empty data gives an empty string.
     ''' </summary>
-    Friend Function A(ByVal data() As Byte, ByVal algorithm As KL, Optional ByVal withDashes As Boolean = False) As String
+    Friend Function ComputeHashHex(ByVal data() As Byte, ByVal algorithm As HashAlgorithmKind, Optional ByVal withDashes As Boolean = False) As String
         If data Is Nothing OrElse data.Length = 0 Then Return String.Empty
-        Dim hash() As Byte = A(data, algorithm)
+        Dim hash() As Byte = ComputeHash(data, algorithm)
         If withDashes Then Return BitConverter.ToString(hash)
         Return BitConverter.ToString(hash).Replace(VDownloader.RuntimeStrings.GetString(3069), String.Empty)
     End Function
     ''' <summary>
     ''' Nothing or empty data gives a zero-length array.
     ''' </summary>
-    Friend Function A(ByVal data() As Byte, ByVal algorithm As KL) As Byte()
+    Friend Function ComputeHash(ByVal data() As Byte, ByVal algorithm As HashAlgorithmKind) As Byte()
         If data Is Nothing OrElse data.Length = 0 Then Return New Byte(-1) {}
-        Dim hasher As Security.Cryptography.HashAlgorithm = A(algorithm)
+        Dim hasher As Security.Cryptography.HashAlgorithm = GetHasher(algorithm)
         Return hasher.ComputeHash(data)
     End Function
 #End Region
