@@ -4,7 +4,7 @@ Namespace A
 ''' </summary>
 <System.AttributeUsage(AttributeTargets.Assembly Or AttributeTargets.Class Or AttributeTargets.Method)> Public NotInheritable Class IL : Inherits Attribute
 End Class
-<IL()> Friend Module LL
+<IL()> Friend Module NumberHelper
 #Region "Check"
     ''' <summary>
     ''' Approaches the value of <paramref name="value"/> to the boundaries.
@@ -13,8 +13,8 @@ End Class
     ''' <param name="minValue">The min boundary.</param>
     ''' <param name="maxValue">The max boundary.</param>
     ''' <returns>The nearest boundary in case the value falls outside its range, else returns the value itself.</returns>
-    <IL()> Friend Function A(ByVal value As Integer, Optional ByVal minValue As Integer = 0, Optional ByVal maxValue As Integer = Integer.MaxValue) As Integer
-        ' A(15, 0, 10) returns 10 and A(-3) returns 0. If minValue exceeds maxValue, a value below
+    <IL()> Friend Function Clamp(ByVal value As Integer, Optional ByVal minValue As Integer = 0, Optional ByVal maxValue As Integer = Integer.MaxValue) As Integer
+        ' Clamp(15, 0, 10) returns 10 and Clamp(-3) returns 0. If minValue exceeds maxValue, a value below
         ' minValue still returns minValue.
         If value < minValue Then
             Return minValue
@@ -32,7 +32,7 @@ End Class
     ''' <param name="parts">The number of parts to divide in.</param>
     ''' <param name="minPart">The min boundary of each part.</param>
     ''' <returns>An <see cref="Integer"/> array holding each part.</returns>
-    <IL()> Friend Function A(ByVal total As Integer, ByVal parts As Integer, Optional ByVal minPart As Integer = 0, Optional ByVal randomize As Boolean = True) As Integer()
+    <IL()> Friend Function Segment(ByVal total As Integer, ByVal parts As Integer, Optional ByVal minPart As Integer = 0, Optional ByVal randomize As Boolean = True) As Integer()
         ' Returns the single-element array {total} when parts is under 2 or total cannot exceed
         ' minPart for every part. Callers cannot assume the array has parts entries.
         If total <= minPart * parts OrElse parts < 2 Then Return New Integer() {total}
@@ -74,7 +74,7 @@ End Class
     ''' </summary>
     ''' <param name="hexText">The <see cref="String"/> of hexadecimal digits to convert.</param>
     ''' <returns>A <see cref="Byte"/> array holding one byte for each pair of digits.</returns>
-    Friend Function A(ByVal hexText As String) As Byte()
+    Friend Function HexToBytes(ByVal hexText As String) As Byte()
         ' Nothing or empty text gives an empty array.
         If String.IsNullOrEmpty(hexText) Then Return New Byte(-1) {}
         Dim length As Integer = hexText.Length
@@ -107,7 +107,7 @@ End Class
     ''' <param name="totalWidth">The length of the output string.</param>
     ''' <param name="padChar">The char to left pad the output with.</param>
     ''' <returns>The number in the new base, padded to <paramref name="totalWidth"/> length.</returns>
-    Friend Function A(ByVal number As String, ByVal fromBase As Integer, ByVal toBase As Integer, Optional ByVal upperCase As Boolean = True, Optional ByVal totalWidth As Byte = 1, Optional ByVal padChar As Char = "0"c) As String
+    Friend Function ConvertAnyBase(ByVal number As String, ByVal fromBase As Integer, ByVal toBase As Integer, Optional ByVal upperCase As Boolean = True, Optional ByVal totalWidth As Byte = 1, Optional ByVal padChar As Char = "0"c) As String
         ' Arbitrary-length conversion. digits and powers hold numbers in toBase, least significant
         ' slot first. powers starts at 1 and is multiplied by fromBase after each input digit, and
         ' each digit is added to digits times the current power.
@@ -186,7 +186,7 @@ End Class
     ''' <param name="totalWidth">The length of the output string.</param>
     ''' <param name="padChar">The char to left pad the output with.</param>
     ''' <returns>The number in its new base, padded to <paramref name="totalWidth"/> length.</returns>
-    <IL()> Friend Function A(ByVal number As Long, ByVal toBase As Byte, Optional ByVal upperCase As Boolean = True, Optional ByVal totalWidth As Byte = 1, Optional ByVal padChar As Char = "0"c) As String
+    <IL()> Friend Function LongToText(ByVal number As Long, ByVal toBase As Byte, Optional ByVal upperCase As Boolean = True, Optional ByVal totalWidth As Byte = 1, Optional ByVal padChar As Char = "0"c) As String
         Dim result As String
         ' upperCase matters only for base 16. Convert writes negative values in two's complement
         ' for bases 2, 8 and 16.
@@ -231,7 +231,7 @@ End Class
     ''' </summary>
     ''' <param name="number">The number to convert. Its base is <paramref name="fromBase"/>.</param>
     ''' <param name="fromBase">The base of <paramref name="number"/>.</param>
-    Friend Function A(ByVal number As String, ByVal fromBase As Byte) As Long
+    Friend Function TextToLong(ByVal number As String, ByVal fromBase As Byte) As Long
         ' Bases 2, 8 and 16 use Convert's own parsing, and base 10 uses CLng.
         Select Case fromBase
             Case 2, 8, 16
@@ -268,7 +268,7 @@ End Class
     ''' <param name="totalWidth">The length of the output string.</param>
     ''' <param name="padChar">The char to left pad the output with.</param>
     ''' <returns>The number in the new base, padded to <paramref name="totalWidth"/> length.</returns>
-    Friend Function B(ByVal number As String, ByVal fromBase As Byte, ByVal toBase As Byte, ByVal upperCase As Boolean, Optional ByVal totalWidth As Byte = 1, Optional ByVal padChar As Char = "0"c) As String
+    Friend Function ConvertCommonBase(ByVal number As String, ByVal fromBase As Byte, ByVal toBase As Byte, ByVal upperCase As Boolean, Optional ByVal totalWidth As Byte = 1, Optional ByVal padChar As Char = "0"c) As String
         ' With equal bases the text is only uppercased and padded, never parsed or checked.
         If fromBase = toBase Then
             If upperCase Then number = number.ToUpper()
@@ -277,12 +277,12 @@ End Class
         End If
         Dim value As Long
         ' Goes through a Long, so the value must fit Long.
-        If fromBase = 10 Then value = CLng(number) Else value = A(number, fromBase)
+        If fromBase = 10 Then value = CLng(number) Else value = TextToLong(number, fromBase)
         If toBase = 10 Then
             ' Pads only shorter results and never truncates.
             Return value.ToString().PadLeft(totalWidth, padChar)
         Else
-            Return A(value, toBase, upperCase, totalWidth, padChar)
+            Return LongToText(value, toBase, upperCase, totalWidth, padChar)
         End If
     End Function
 #End Region
