@@ -67,15 +67,15 @@ Public Enum HashAlgorithmKind As Integer
 
 End Enum
 
-Friend Enum ML As Integer
+Friend Enum StringCase As Integer
 
-    A
+    Unchanged
 
-    B
+    Upper
 
-    C
+    Lower
 
-    D
+    Inverted
 
 End Enum
 
@@ -83,7 +83,7 @@ End Enum
 ''' Declaration order is not numeric order. AB is 26, BB and CB are 30 and 31, then DB drops back to
 ''' 27, so EB and FB are 28 and 29.
 ''' </summary>
-Friend Enum MK As Integer
+Friend Enum Product As Integer
 
     <System.ComponentModel.Description("the Product")> A = 0
 

@@ -6,7 +6,7 @@ Imports System.Text.RegularExpressions
 
 Namespace A
 ''' Common string helper methods.
-Module NL
+Module StringHelper
 #Region "Public Char Constants"
 
     ''' Represents the 'black circle' character U+25CF.
@@ -496,13 +496,13 @@ Module NL
 
     ''' Converts the specified char to defined case format.
     ''' The default case is the same as value defined.
-    Friend Function Conversion(ByVal value As Char, ByVal stringCase As ML) As Char
+    Friend Function Conversion(ByVal value As Char, ByVal stringCase As StringCase) As Char
         Select Case stringCase
-            Case ML.B
+            Case StringCase.Upper
                 Return Char.ToUpper(value)
-            Case ML.C
+            Case StringCase.Lower
                 Return Char.ToLower(value)
-            Case ML.D
+            Case StringCase.Inverted
                 If Char.IsUpper(value) Then
                     Return Char.ToLower(value)
                 ElseIf Char.IsLower(value) Then
@@ -517,17 +517,17 @@ Module NL
 
     ''' Converts the value of current string to Upper, Lower or Inverted case format.
     ''' Returns empty string if the input parameter is null or empty.
-    Friend Function Conversion(ByVal value As String, ByVal stringCase As ML) As String
+    Friend Function Conversion(ByVal value As String, ByVal stringCase As StringCase) As String
         If String.IsNullOrEmpty(value) Then Return String.Empty
 
         Select Case stringCase
-            Case ML.A
+            Case StringCase.Unchanged
                 Return value
-            Case ML.B
+            Case StringCase.Upper
                 Return value.ToUpper()
-            Case ML.C
+            Case StringCase.Lower
                 Return value.ToLower()
-            Case ML.D
+            Case StringCase.Inverted
                 Dim result As New StringBuilder()
 
                 For index As Int32 = 0 To value.Length - 1
