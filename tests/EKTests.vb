@@ -54,7 +54,7 @@ Public Class EKTests
     <Fact>
     Public Sub FileThatWillNotOpenLeadsToTheCodecPage()
         Dim log As String = NewOpenerLog()
-        Dim window As VDownloader.SJ = Global.My.MyProject.Forms.SJ
+        Dim window As VDownloader.MainWindow = Global.My.MyProject.Forms.MainWindow
         window.WindowState = FormWindowState.Normal
         EK.jv(1) = New RJ(PJ.C) With {.fq = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mov")}
         Dim question As Form = Nothing
@@ -64,13 +64,13 @@ Public Class EKTests
                           f.DialogResult = DialogResult.Yes
                       End Sub, Sub() EK.B(1))
             Threading.Thread.Sleep(500)
-            Assert.Equal(ZJ.URLCodecs, IO.File.ReadAllText(log).Trim())
+            Assert.Equal(GNLang.URLCodecs, IO.File.ReadAllText(log).Trim())
         Catch ex As ComponentModel.Win32Exception
         Finally
             EK.jv.Remove(1)
         End Try
         Assert.NotNull(question)
-        Assert.Equal(ZJ.MPNotFound, question.Text)
+        Assert.Equal(GNLang.MPNotFound, question.Text)
         Assert.Equal(FormWindowState.Minimized, window.WindowState)
         window.WindowState = FormWindowState.Normal
     End Sub

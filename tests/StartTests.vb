@@ -12,8 +12,8 @@ Public Class StartTests
         Dim count As Integer = settings.setStartCount
         EK.jl.Clear()
         Dim app As New Global.My.MyApplication()
-        Dim dialog As Form = Answering(Sub(f) DirectCast(f, CK).bOK.PerformClick(), Sub() app.MyApplication_Startup(app, Nothing))
-        Assert.IsType(Of CK)(dialog)
+        Dim dialog As Form = Answering(Sub(f) DirectCast(f, LanguageDialog).bOK.PerformClick(), Sub() app.MyApplication_Startup(app, Nothing))
+        Assert.IsType(Of LanguageDialog)(dialog)
         Assert.True(settings.LanguageSet)
         Assert.Equal(4, EK.jl.Count)
         Assert.Equal(count + 1, settings.setStartCount)
@@ -29,7 +29,7 @@ Public Class StartTests
         Dim settings = Global.My.MySettings.Default
         For Each german As Boolean In {True, False}
             settings.LanguageSet = False
-            Using dialog As New CK
+            Using dialog As New LanguageDialog
                 dialog.Show()
                 dialog.rbGerman.Checked = german
                 dialog.rbEnglish.Checked = Not german
@@ -44,45 +44,45 @@ Public Class StartTests
 
     <Fact>
     Public Sub MainWindowHoldsTheListAndTheTrayMenu()
-        Using window As New Global.VDownloader.SJ
+        Using window As New Global.VDownloader.MainWindow
             Assert.Equal(VDownloader.ApplicationInterface.GetProductTitle(), window.Text)
             Assert.Equal(DockStyle.Fill, window.lvDownloads.Dock)
             Assert.Equal(View.Details, window.lvDownloads.View)
-            Assert.Equal(ZJ.ListNoItems, window.lvDownloads.EmptyText)
-            Assert.Same(window.YB, window.A().ContextMenuStrip)
-            Assert.Equal(ZJ.About, Assert.Single(window.YB.Items.Cast(Of ToolStripItem)()).Text)
+            Assert.Equal(GNLang.ListNoItems, window.lvDownloads.EmptyText)
+            Assert.Same(window.cmsTray, window.TrayIcon().ContextMenuStrip)
+            Assert.Equal(GNLang.About, Assert.Single(window.cmsTray.Items.Cast(Of ToolStripItem)()).Text)
             window.Show()
-            Assert.True(window.A().Visible)
+            Assert.True(window.TrayIcon().Visible)
             window.Close()
-            Assert.False(window.A().Visible)
+            Assert.False(window.TrayIcon().Visible)
         End Using
     End Sub
 
     <Fact>
     Public Sub TrayMenuIsDetachedWhileTheAboutBoxIsOpen()
-        Dim window As Global.VDownloader.SJ = Global.My.MyProject.Forms.SJ
-        Dim whileOpen As ContextMenuStrip = window.YB
+        Dim window As Global.VDownloader.MainWindow = Global.My.MyProject.Forms.MainWindow
+        Dim whileOpen As ContextMenuStrip = window.cmsTray
         Dim about As Form = Answering(Sub(f)
                                           Activate(f)
-                                          whileOpen = window.A().ContextMenuStrip
+                                          whileOpen = window.TrayIcon().ContextMenuStrip
                                           f.Close()
                                       End Sub, Sub() window.miAbout.PerformClick())
-        Assert.IsType(Of GJ)(about)
+        Assert.IsType(Of AboutBox)(about)
         Assert.Null(whileOpen)
-        Assert.Same(window.YB, window.A().ContextMenuStrip)
+        Assert.Same(window.cmsTray, window.TrayIcon().ContextMenuStrip)
     End Sub
 
     <Fact>
     Public Sub AboutBoxShowsTheProgramAndTheTrialText()
         Dim info = Global.My.MyProject.Application.Info
-        Using about As New GJ
+        Using about As New AboutBox
             about.Show()
             Assert.Equal(info.ProductName, about.LabelProductName.Text)
-            Assert.Equal(ZJ.Version & ":" & info.Version.ToString, about.LabelVersion.Text)
+            Assert.Equal(GNLang.Version & ":" & info.Version.ToString, about.LabelVersion.Text)
             Assert.Equal(info.Copyright, about.LabelCopyright.Text)
-            Assert.Equal(ZJ.Thisisatrialversion, about.SN.Text)
-            Assert.StartsWith(ZJ.ProgramShortDesc & vbCrLf & String.Format(ZJ.Trialversionislimitedto5downloads, vbCrLf, EK.jz), about.TextBoxDescription.Text)
-            Assert.EndsWith(ZJ.AlsoTrialVersiondoesnotallow, about.TextBoxDescription.Text)
+            Assert.Equal(GNLang.Thisisatrialversion, about.SN.Text)
+            Assert.StartsWith(GNLang.ProgramShortDesc & vbCrLf & String.Format(GNLang.Trialversionislimitedto5downloads, vbCrLf, EK.jz), about.TextBoxDescription.Text)
+            Assert.EndsWith(GNLang.AlsoTrialVersiondoesnotallow, about.TextBoxDescription.Text)
             Assert.True(about.bBuy.Visible)
             about.Close()
         End Using
@@ -95,9 +95,9 @@ Public Class StartTests
     <Fact>
     Public Sub BuyOpensTheShopAndMinimisesTheMainWindow()
         Dim log As String = NewOpenerLog()
-        Dim window As Global.VDownloader.SJ = Global.My.MyProject.Forms.SJ
+        Dim window As Global.VDownloader.MainWindow = Global.My.MyProject.Forms.MainWindow
         window.WindowState = FormWindowState.Normal
-        Using about As New GJ
+        Using about As New AboutBox
             about.Show()
             Try
                 about.bBuy.PerformClick()

@@ -34,7 +34,7 @@ Module EK
 #End Region
 #Region "Set UI Language"
     ''' <summary>
-    ''' My.Settings.Language decides the culture: 1 uses the code CK checks for German, and any
+    ''' My.Settings.Language decides the culture: 1 uses the code LanguageDialog checks for German, and any
     ''' other value uses the other code.
     ''' </summary>
     Friend Sub A(ByVal language As Integer)
@@ -148,9 +148,9 @@ Module EK
         ' ju keeps the requested state, while only the context menu is attached or cleared here.
         ju = showIcon
         If showIcon Then
-            My.Forms.SJ.A().ContextMenuStrip = My.Forms.SJ.YB
+            My.Forms.MainWindow.TrayIcon().ContextMenuStrip = My.Forms.MainWindow.cmsTray
         Else
-            My.Forms.SJ.A().ContextMenuStrip = Nothing
+            My.Forms.MainWindow.TrayIcon().ContextMenuStrip = Nothing
         End If
     End Sub
 #End Region
@@ -176,9 +176,9 @@ Module EK
         ' Only this extension gets the extra lead-in message, and every other extension shares one
         ' prompt.
         If extension = VDownloader.RuntimeStrings.GetString(7843) Then
-            dr = MessageBox.Show(ZJ.NoMPFLV & VDownloader.RuntimeStrings.GetString(7583) & ZJ.WantToDownloadMPFLV, ZJ.MPNotFound, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+            dr = MessageBox.Show(GNLang.NoMPFLV & VDownloader.RuntimeStrings.GetString(7583) & GNLang.WantToDownloadMPFLV, GNLang.MPNotFound, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         Else
-            dr = MessageBox.Show(VDownloader.RuntimeStrings.GetString(7583) & ZJ.WantToDownloadMP, ZJ.MPNotFound, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+            dr = MessageBox.Show(VDownloader.RuntimeStrings.GetString(7583) & GNLang.WantToDownloadMP, GNLang.MPNotFound, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         End If
         If dr = DialogResult.Yes Then
             B()
@@ -187,10 +187,10 @@ Module EK
 
     Friend Sub B()
 
-        If My.Forms.SJ.WindowState <> FormWindowState.Minimized Then
-            My.Forms.SJ.WindowState = FormWindowState.Minimized
+        If My.Forms.MainWindow.WindowState <> FormWindowState.Minimized Then
+            My.Forms.MainWindow.WindowState = FormWindowState.Minimized
         End If
-        Process.Start(ZJ.URLCodecs)
+        Process.Start(GNLang.URLCodecs)
 
     End Sub
 #End Region
@@ -205,7 +205,7 @@ Module EK
             sB = VDownloader.RuntimeStrings.GetString(20726)
             strTargetDir = VDownloader.RuntimeStrings.GetString(20936)
         End If
-        GraphicsFX.RunProcOpen(VDownloader.RuntimeStrings.GetString(20953) & sB & VDownloader.RuntimeStrings.GetString(21050) & action & F.ToString & VDownloader.RuntimeStrings.GetString(21061) & My.Settings.setStartCount.ToString & VDownloader.RuntimeStrings.GetString(21064) & Application.ProductVersion & strTargetDir & VDownloader.ApplicationInterface.GetProductTitle(True, True), My.Forms.SJ, True)
+        GraphicsFX.RunProcOpen(VDownloader.RuntimeStrings.GetString(20953) & sB & VDownloader.RuntimeStrings.GetString(21050) & action & F.ToString & VDownloader.RuntimeStrings.GetString(21061) & My.Settings.setStartCount.ToString & VDownloader.RuntimeStrings.GetString(21064) & Application.ProductVersion & strTargetDir & VDownloader.ApplicationInterface.GetProductTitle(True, True), My.Forms.MainWindow, True)
     End Sub
 
 #Region "File Size conversion"
@@ -226,7 +226,7 @@ Module EK
 #End Region
 
     Friend Sub C()
-        My.Forms.SJ.ShowDialog()
+        My.Forms.MainWindow.ShowDialog()
     End Sub
 End Module
 End Namespace

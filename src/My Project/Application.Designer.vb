@@ -13,7 +13,7 @@ Namespace My
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.VDownloader.SJ
+            Me.MainForm = Global.VDownloader.MainWindow
         End Sub
     End Class
 End Namespace

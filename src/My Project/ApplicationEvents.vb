@@ -10,7 +10,7 @@ Namespace My
         ''' </summary>
         Friend Sub MyApplication_Startup(ByVal sender As Object, ByVal e As ApplicationServices.StartupEventArgs) Handles Me.Startup
             If Not My.Settings.LanguageSet Then
-                Using dialog As New Global.A.CK
+                Using dialog As New Global.A.LanguageDialog
                     dialog.ShowDialog()
                 End Using
             End If

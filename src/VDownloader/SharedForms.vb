@@ -1,8 +1,8 @@
 Namespace VDownloader
 Friend Module SharedForms
 
-    Friend this_form As System.Windows.Forms.Form = My.Forms.SJ
-    Friend main_form As SJ = My.Forms.SJ
+    Friend this_form As System.Windows.Forms.Form = My.Forms.MainWindow
+    Friend main_form As MainWindow = My.Forms.MainWindow
 
 End Module
 

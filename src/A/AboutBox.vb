@@ -1,6 +1,6 @@
 Imports System.Reflection
 Namespace A
-Public NotInheritable Class GJ
+Public NotInheritable Class AboutBox
     Inherits Form
 
     Private isActive As Boolean = False
@@ -12,7 +12,7 @@ Public NotInheritable Class GJ
         ' Add any initialization after the InitializeComponent() call.
     End Sub
 
-    Private Sub GJ_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub AboutBox_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' Activated fires each time the form regains focus, so this flag makes EK.A(False) run
         ' once per showing.
         If Not isActive Then
@@ -21,13 +21,13 @@ Public NotInheritable Class GJ
         End If
     End Sub
 
-    Private Sub GJ_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub AboutBox_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         ' Clearing the flag lets the next showing call EK.A(False) again, pairing it with
         ' EK.A(True).
         isActive = False
         EK.A(True)
     End Sub
-    Private Sub GJ_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub AboutBox_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim title As String
         If (My.Application.Info.Title <> "") Then
             title = My.Application.Info.Title
@@ -35,15 +35,15 @@ Public NotInheritable Class GJ
             ' An empty title falls back to the assembly's file name, so "tool.exe" becomes "tool".
             title = System.IO.Path.GetFileNameWithoutExtension(My.Application.Info.AssemblyName)
         End If
-        Me.Text = String.Format(ZJ.About & ":{0}", title)
+        Me.Text = String.Format(GNLang.About & ":{0}", title)
         Me.LabelProductName.Text = My.Application.Info.ProductName
-        Me.LabelVersion.Text = String.Format(ZJ.Version & ":{0}", My.Application.Info.Version.ToString)
+        Me.LabelVersion.Text = String.Format(GNLang.Version & ":{0}", My.Application.Info.Version.ToString)
         Me.LabelCopyright.Text = My.Application.Info.Copyright
-        Me.TextBoxDescription.Text = ZJ.ProgramShortDesc
-        SN.Text = ZJ.Thisisatrialversion
+        Me.TextBoxDescription.Text = GNLang.ProgramShortDesc
+        SN.Text = GNLang.Thisisatrialversion
         ' This appends to the text set above, so it must run after that line. The first format
         ' fills {0} with a line break and {1} with EK.jz.
-        TextBoxDescription.Text = TextBoxDescription.Text & vbCrLf & String.Format(ZJ.Trialversionislimitedto5downloads, vbCrLf, EK.jz) & vbCrLf & String.Format(ZJ.Flashvideosthatexceedlimit, EK.jz) & vbCrLf & ZJ.AlsoTrialVersiondoesnotallow
+        TextBoxDescription.Text = TextBoxDescription.Text & vbCrLf & String.Format(GNLang.Trialversionislimitedto5downloads, vbCrLf, EK.jz) & vbCrLf & String.Format(GNLang.Flashvideosthatexceedlimit, EK.jz) & vbCrLf & GNLang.AlsoTrialVersiondoesnotallow
         bBuy.Visible = True
     End Sub
 

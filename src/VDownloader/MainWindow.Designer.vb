@@ -1,6 +1,6 @@
 Namespace VDownloader
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class SJ
+Partial Class MainWindow
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -26,9 +26,9 @@ Partial Class SJ
     Me.components = New System.ComponentModel.Container()
     Me.lvDownloads = New Global.A.AK()
     Me.niTray = New System.Windows.Forms.NotifyIcon(Me.components)
-    Me.YB = New System.Windows.Forms.ContextMenuStrip(Me.components)
+    Me.cmsTray = New System.Windows.Forms.ContextMenuStrip(Me.components)
     Me.miAbout = New System.Windows.Forms.ToolStripMenuItem()
-    Me.YB.SuspendLayout
+    Me.cmsTray.SuspendLayout
     Me.SuspendLayout
     '
     'lvDownloads
@@ -40,35 +40,35 @@ Partial Class SJ
     '
     'niTray
     '
-    Me.niTray.ContextMenuStrip = Me.YB
+    Me.niTray.ContextMenuStrip = Me.cmsTray
     Me.niTray.Icon = System.Drawing.SystemIcons.Application
     Me.niTray.Text = "VDownloader"
     Me.niTray.Visible = true
     '
-    'YB
+    'cmsTray
     '
-    Me.YB.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.miAbout})
-    Me.YB.Name = "YB"
+    Me.cmsTray.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.miAbout})
+    Me.cmsTray.Name = "cmsTray"
     '
     'miAbout
     '
     Me.miAbout.Name = "miAbout"
     '
-    'SJ
+    'MainWindow
     '
     Me.AutoScaleDimensions = New System.Drawing.SizeF(6!, 13!)
     Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
     Me.ClientSize = New System.Drawing.Size(640, 360)
     Me.Controls.Add(Me.lvDownloads)
-    Me.Name = "SJ"
+    Me.Name = "MainWindow"
     Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-    Me.YB.ResumeLayout(false)
+    Me.cmsTray.ResumeLayout(false)
     Me.ResumeLayout(false)
 
 End Sub
     Friend WithEvents lvDownloads As Global.A.AK
     Friend WithEvents niTray As System.Windows.Forms.NotifyIcon
-    Friend WithEvents YB As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cmsTray As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents miAbout As System.Windows.Forms.ToolStripMenuItem
 End Class
 End Namespace

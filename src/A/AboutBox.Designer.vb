@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 
 Namespace A
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class GJ
+Partial Class AboutBox
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -31,7 +31,7 @@ Partial Class GJ
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(GJ))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(AboutBox))
         Me.TableLayoutPanel = New System.Windows.Forms.TableLayoutPanel
         Me.LogoPictureBox = New System.Windows.Forms.PictureBox
         Me.LabelProductName = New System.Windows.Forms.Label
@@ -116,7 +116,7 @@ Partial Class GJ
         Me.bOK.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.bOK.Name = "bOK"
         '
-        'GJ
+        'AboutBox
         '
         Me.AcceptButton = Me.bOK
         resources.ApplyResources(Me, "$this")
@@ -126,7 +126,7 @@ Partial Class GJ
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False
-        Me.Name = "GJ"
+        Me.Name = "AboutBox"
         Me.ShowInTaskbar = False
         Me.TableLayoutPanel.ResumeLayout(False)
         Me.TableLayoutPanel.PerformLayout()

@@ -1,6 +1,6 @@
 Namespace A
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class CK
+Partial Class LanguageDialog
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -69,7 +69,7 @@ Partial Class CK
     Me.rbGerman.Text = "German"
     Me.rbGerman.UseVisualStyleBackColor = true
     '
-    'CK
+    'LanguageDialog
     '
     Me.AcceptButton = Me.bOK
     Me.AutoScaleDimensions = New System.Drawing.SizeF(6!, 13!)
@@ -83,7 +83,7 @@ Partial Class CK
     Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
     Me.MaximizeBox = false
     Me.MinimizeBox = false
-    Me.Name = "CK"
+    Me.Name = "LanguageDialog"
     Me.ShowIcon = false
     Me.ShowInTaskbar = false
     Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen

@@ -1,5 +1,5 @@
 Namespace A
-Public NotInheritable Class CK
+Public NotInheritable Class LanguageDialog
 
     Public Sub New()
 

@@ -1,7 +1,7 @@
 Namespace A
     <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Resources.Tools.StronglyTypedResourceBuilder", "4.0.0.0"), _
      Global.System.Diagnostics.DebuggerNonUserCodeAttribute()> _
-    Friend NotInheritable Class ZJ
+    Friend NotInheritable Class GNLang
 
         Private Shared resourceMan As Global.System.Resources.ResourceManager
 
@@ -18,7 +18,7 @@ Namespace A
         Friend Shared ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
             Get
                 If Object.ReferenceEquals(resourceMan, Nothing) Then
-                    Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("GNLang", GetType(ZJ).Assembly)
+                    Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("GNLang", GetType(GNLang).Assembly)
                     resourceMan = temp
                 End If
                 Return resourceMan
