@@ -1,5 +1,5 @@
 ''' <summary>
-''' The pieces that the build joined: the TreeSet comparers, EK's size lookup through
+''' The pieces that the build joined: the TreeSet comparers, AppGlobals' size lookup through
 ''' ArrayHelper.PosOf, and the shared generator Consts.Rng.
 ''' </summary>
 Public Class BuildTests
@@ -19,11 +19,11 @@ Public Class BuildTests
 
     <Fact>
     Public Sub SizeLookupReadsTheNumberBetweenTheFieldAndTheLineEnd()
-        Dim format As New FJ With {.C = Text.Encoding.ASCII.GetBytes("Content-Length: "), .D = New Byte() {13, 10}}
+        Dim format As New FormatData With {.SizeField = Text.Encoding.ASCII.GetBytes("Content-Length: "), .SizeFieldEnd = New Byte() {13, 10}}
         Dim data As Byte() = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: 4711" & vbCrLf & vbCrLf & "FLV")
-        Assert.Equal(4711L, EK.A(data, format, 0, True))
-        Assert.Equal(-1L, EK.A(data, format, 30, True))
-        Assert.Throws(Of InvalidCastException)(Function() EK.A(Text.Encoding.ASCII.GetBytes("12a")))
+        Assert.Equal(4711L, AppGlobals.FindFileSize(data, format, 0, True))
+        Assert.Equal(-1L, AppGlobals.FindFileSize(data, format, 30, True))
+        Assert.Throws(Of InvalidCastException)(Function() AppGlobals.ParseFileSize(Text.Encoding.ASCII.GetBytes("12a")))
     End Sub
 
     <Fact>

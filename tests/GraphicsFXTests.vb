@@ -51,7 +51,7 @@ Public Class GraphicsFXTests
     Public Sub EmbeddedResourceIsRead()
         Dim data As Byte() = GraphicsFX.GetFromResource("GNLang.resources")
         Assert.Equal(New Byte() {&HCE, &HCA, &HEF, &HBE}, data.Take(4))
-        Assert.Equal(data, GraphicsFX.GetFromResource("GNLang.resources", GetType(EK).Assembly))
+        Assert.Equal(data, GraphicsFX.GetFromResource("GNLang.resources", GetType(AppGlobals).Assembly))
         Assert.Empty(GraphicsFX.GetFromResource("no-such-resource"))
     End Sub
 

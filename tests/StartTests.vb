@@ -10,18 +10,18 @@ Public Class StartTests
         Dim settings = Global.My.MySettings.Default
         settings.LanguageSet = False
         Dim count As Integer = settings.setStartCount
-        EK.jl.Clear()
+        AppGlobals.Formats.Clear()
         Dim app As New Global.My.MyApplication()
         Dim dialog As Form = Answering(Sub(f) DirectCast(f, LanguageDialog).bOK.PerformClick(), Sub() app.MyApplication_Startup(app, Nothing))
         Assert.IsType(Of LanguageDialog)(dialog)
         Assert.True(settings.LanguageSet)
-        Assert.Equal(4, EK.jl.Count)
+        Assert.Equal(4, AppGlobals.Formats.Count)
         Assert.Equal(count + 1, settings.setStartCount)
 
         dialog = Answering(Sub(f) f.Close(), Sub() app.MyApplication_Startup(app, Nothing))
         Assert.Null(dialog)
         Assert.Equal(count + 2, settings.setStartCount)
-        EK.jl.Clear()
+        AppGlobals.Formats.Clear()
     End Sub
 
     <Fact>
@@ -81,7 +81,7 @@ Public Class StartTests
             Assert.Equal(GNLang.Version & ":" & info.Version.ToString, about.LabelVersion.Text)
             Assert.Equal(info.Copyright, about.LabelCopyright.Text)
             Assert.Equal(GNLang.Thisisatrialversion, about.SN.Text)
-            Assert.StartsWith(GNLang.ProgramShortDesc & vbCrLf & String.Format(GNLang.Trialversionislimitedto5downloads, vbCrLf, EK.jz), about.TextBoxDescription.Text)
+            Assert.StartsWith(GNLang.ProgramShortDesc & vbCrLf & String.Format(GNLang.Trialversionislimitedto5downloads, vbCrLf, AppGlobals.jz), about.TextBoxDescription.Text)
             Assert.EndsWith(GNLang.AlsoTrialVersiondoesnotallow, about.TextBoxDescription.Text)
             Assert.True(about.bBuy.Visible)
             about.Close()

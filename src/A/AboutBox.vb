@@ -13,19 +13,19 @@ Public NotInheritable Class AboutBox
     End Sub
 
     Private Sub AboutBox_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
-        ' Activated fires each time the form regains focus, so this flag makes EK.A(False) run
-        ' once per showing.
+        ' Activated fires each time the form regains focus, so this flag makes
+        ' AppGlobals.ShowTrayIcon(False) run once per showing.
         If Not isActive Then
             isActive = True
-            EK.A(False)
+            AppGlobals.ShowTrayIcon(False)
         End If
     End Sub
 
     Private Sub AboutBox_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
-        ' Clearing the flag lets the next showing call EK.A(False) again, pairing it with
-        ' EK.A(True).
+        ' Clearing the flag lets the next showing call AppGlobals.ShowTrayIcon(False) again,
+        ' pairing it with AppGlobals.ShowTrayIcon(True).
         isActive = False
-        EK.A(True)
+        AppGlobals.ShowTrayIcon(True)
     End Sub
     Private Sub AboutBox_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim title As String
@@ -42,13 +42,13 @@ Public NotInheritable Class AboutBox
         Me.TextBoxDescription.Text = GNLang.ProgramShortDesc
         SN.Text = GNLang.Thisisatrialversion
         ' This appends to the text set above, so it must run after that line. The first format
-        ' fills {0} with a line break and {1} with EK.jz.
-        TextBoxDescription.Text = TextBoxDescription.Text & vbCrLf & String.Format(GNLang.Trialversionislimitedto5downloads, vbCrLf, EK.jz) & vbCrLf & String.Format(GNLang.Flashvideosthatexceedlimit, EK.jz) & vbCrLf & GNLang.AlsoTrialVersiondoesnotallow
+        ' fills {0} with a line break and {1} with AppGlobals.jz.
+        TextBoxDescription.Text = TextBoxDescription.Text & vbCrLf & String.Format(GNLang.Trialversionislimitedto5downloads, vbCrLf, AppGlobals.jz) & vbCrLf & String.Format(GNLang.Flashvideosthatexceedlimit, AppGlobals.jz) & vbCrLf & GNLang.AlsoTrialVersiondoesnotallow
         bBuy.Visible = True
     End Sub
 
     Private Sub bBuy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bBuy.Click
-        EK.B("https://shop.example/orders/buynow/10039")
+        AppGlobals.OpenShopPage("https://shop.example/orders/buynow/10039")
     End Sub
     Private Sub bOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bOK.Click
         Me.Close()

@@ -5,8 +5,8 @@ Public NotInheritable Class LanguageDialog
 
         InitializeComponent()
         Try
-            ' German is preselected when the installed UI culture starts with the same code EK
-            ' applies for language 1.
+            ' German is preselected when the installed UI culture starts with the same code
+            ' AppGlobals applies for language 1.
             If Globalization.CultureInfo.InstalledUICulture.Name.ToLower.StartsWith(VDownloader.RuntimeStrings.GetString(20726)) Then
                 rbGerman.Checked = True
             End If

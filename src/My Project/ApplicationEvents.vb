@@ -14,8 +14,8 @@ Namespace My
                     dialog.ShowDialog()
                 End Using
             End If
-            Global.A.EK.A(My.Settings.Language)
-            Global.A.EK.A()
+            Global.A.AppGlobals.SetUILanguage(My.Settings.Language)
+            Global.A.AppGlobals.LoadFormatData()
             My.Settings.setStartCount += 1
         End Sub
     End Class

@@ -1,38 +1,38 @@
 ''' <summary>
-''' EK: the format table, the end of a download and the codec question.
+''' AppGlobals: the format table, the end of a download and the codec question.
 ''' </summary>
 <Collection("UI")>
-Public Class EKTests
+Public Class GlobalsTests
 
     <Fact>
     Public Sub FormatTableHoldsFourSignaturesWithTheirSaveFlags()
         Dim settings = Global.My.MySettings.Default
         settings.SaveFLV = True
         settings.SaveMOV = False
-        EK.jl.Clear()
-        EK.A()
+        AppGlobals.Formats.Clear()
+        AppGlobals.LoadFormatData()
         Try
-            Assert.Equal(4, EK.jl.Count)
-            Assert.All(EK.jl, Sub(f)
+            Assert.Equal(4, AppGlobals.Formats.Count)
+            Assert.All(AppGlobals.Formats, Sub(f)
                                   Assert.Equal(f.al.Length - 2, f.am)
                                   Assert.Equal(f.al.Length, f.aq.Length)
                                   Assert.Equal(New Byte() {13, 10}, f.al.Take(2))
                               End Sub)
-            Assert.Equal({True, True, False, True}, EK.jl.Select(Function(f) f.ar))
-            Assert.Equal(New EJ() {EJ.A, EJ.A, EJ.A, EJ.C}, EK.jl.Select(Function(f) f.an).ToArray())
-            Assert.Equal(New Byte() {&H46, &H4C, &H56}, EK.jl(3).B.Take(3))
+            Assert.Equal({True, True, False, True}, AppGlobals.Formats.Select(Function(f) f.SaveEnabled))
+            Assert.Equal(New EJ() {EJ.A, EJ.A, EJ.A, EJ.C}, AppGlobals.Formats.Select(Function(f) f.an).ToArray())
+            Assert.Equal(New Byte() {&H46, &H4C, &H56}, AppGlobals.Formats(3).B.Take(3))
         Finally
-            EK.jl.Clear()
+            AppGlobals.Formats.Clear()
             settings.SaveMOV = True
         End Try
     End Sub
 
     Private Shared Function Finished(ByVal state As PJ, ByVal path As String, Optional ByVal fs As Boolean = False, Optional ByVal I As Boolean = False) As Form
-        EK.jv(1) = New RJ(state) With {.fq = path, .fs = fs, .I = I}
+        AppGlobals.Downloads(1) = New Download(state) With {.FilePath = path, .fs = fs, .I = I}
         Try
-            Return Answering(Sub(f) f.DialogResult = DialogResult.No, Sub() EK.B(1))
+            Return Answering(Sub(f) f.DialogResult = DialogResult.No, Sub() AppGlobals.DownloadCompleted(1))
         Finally
-            EK.jv.Remove(1)
+            AppGlobals.Downloads.Remove(1)
         End Try
     End Function
 
@@ -44,7 +44,7 @@ Public Class EKTests
         Assert.Null(Finished(PJ.B, ""))
         Assert.Null(Finished(PJ.B, missing, fs:=True))
         Assert.Null(Finished(PJ.B, missing, I:=True))
-        Assert.Throws(Of KeyNotFoundException)(Sub() EK.B(2))
+        Assert.Throws(Of KeyNotFoundException)(Sub() AppGlobals.DownloadCompleted(2))
     End Sub
 
     ''' <summary>
@@ -56,18 +56,18 @@ Public Class EKTests
         Dim log As String = NewOpenerLog()
         Dim window As VDownloader.MainWindow = Global.My.MyProject.Forms.MainWindow
         window.WindowState = FormWindowState.Normal
-        EK.jv(1) = New RJ(PJ.C) With {.fq = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mov")}
+        AppGlobals.Downloads(1) = New Download(PJ.C) With {.FilePath = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mov")}
         Dim question As Form = Nothing
         Try
             Answering(Sub(f)
                           question = f
                           f.DialogResult = DialogResult.Yes
-                      End Sub, Sub() EK.B(1))
+                      End Sub, Sub() AppGlobals.DownloadCompleted(1))
             Threading.Thread.Sleep(500)
             Assert.Equal(GNLang.URLCodecs, IO.File.ReadAllText(log).Trim())
         Catch ex As ComponentModel.Win32Exception
         Finally
-            EK.jv.Remove(1)
+            AppGlobals.Downloads.Remove(1)
         End Try
         Assert.NotNull(question)
         Assert.Equal(GNLang.MPNotFound, question.Text)

@@ -1,5 +1,5 @@
 Namespace A
-Module EK
+Module AppGlobals
 #Region "Global Constants"
     Public Enum DK
         A
@@ -16,14 +16,14 @@ Module EK
     Friend jt As WJ
 #End Region
 #Region "Class Variables"
-    Friend jl As New List(Of FJ)
+    Friend Formats As New List(Of FormatData)
     Friend jo As Boolean = False
     Friend jp As Boolean = False
     Friend jq As Integer = 0
     Friend jr As New Dictionary(Of String, Integer)
-    Friend js As String = Application.StartupPath
-    Friend ju As Boolean = True
-    Friend jv As New Dictionary(Of Integer, RJ)
+    Friend StartupPath As String = Application.StartupPath
+    Friend TrayIconShown As Boolean = True
+    Friend Downloads As New Dictionary(Of Integer, Download)
     Friend F As Integer = 0
     Friend jw As DK = DK.A
     Friend jx As Boolean = False
@@ -34,10 +34,10 @@ Module EK
 #End Region
 #Region "Set UI Language"
     ''' <summary>
-    ''' My.Settings.Language decides the culture: 1 uses the code LanguageDialog checks for German, and any
-    ''' other value uses the other code.
+    ''' My.Settings.Language decides the culture: 1 uses the code LanguageDialog checks for German,
+    ''' and any other value uses the other code.
     ''' </summary>
-    Friend Sub A(ByVal language As Integer)
+    Friend Sub SetUILanguage(ByVal language As Integer)
         Dim asLang As Integer = My.Settings.Language
         If asLang = 1 Then
             My.Application.ChangeUICulture(VDownloader.RuntimeStrings.GetString(20726))
@@ -51,8 +51,8 @@ Module EK
     ''' In each entry, aq has one flag per byte of al, and am is al.Length minus 2, e.g. a 12 byte
     ''' al gives 10.
     ''' </summary>
-    Friend Sub A()
-        Dim df1 As New FJ
+    Friend Sub LoadFormatData()
+        Dim df1 As New FormatData
         With df1
             .A = VDownloader.RuntimeStrings.GetString(20736)
             .ak = DJ.A
@@ -62,14 +62,14 @@ Module EK
             .am = 3
             .B = New Byte() {}
             .an = EJ.A
-            .C = Consts.AsciiEnc.GetBytes(VDownloader.RuntimeStrings.GetString(20759))
-            .D = New Byte() {13, 10}
+            .SizeField = Consts.AsciiEnc.GetBytes(VDownloader.RuntimeStrings.GetString(20759))
+            .SizeFieldEnd = New Byte() {13, 10}
             ' The save flag is copied when the formats load, so a later settings change takes
             ' effect only after this routine runs again.
-            .ar = My.Settings.SaveFLV
+            .SaveEnabled = My.Settings.SaveFLV
         End With
 
-        Dim df2 As New FJ
+        Dim df2 As New FormatData
         With df2
             .A = VDownloader.RuntimeStrings.GetString(20792)
             .ak = DJ.A
@@ -79,12 +79,12 @@ Module EK
             .am = 10
             .B = New Byte() {}
             .an = EJ.A
-            .C = Consts.AsciiEnc.GetBytes(VDownloader.RuntimeStrings.GetString(20759))
-            .D = New Byte() {13, 10}
-            .ar = My.Settings.SaveFLV
+            .SizeField = Consts.AsciiEnc.GetBytes(VDownloader.RuntimeStrings.GetString(20759))
+            .SizeFieldEnd = New Byte() {13, 10}
+            .SaveEnabled = My.Settings.SaveFLV
         End With
 
-        Dim df6 As New FJ
+        Dim df6 As New FormatData
         With df6
             .A = VDownloader.RuntimeStrings.GetString(20818)
             .ak = DJ.A
@@ -94,12 +94,12 @@ Module EK
             .am = 8
             .B = New Byte() {}
             .an = EJ.A
-            .C = Consts.AsciiEnc.GetBytes(VDownloader.RuntimeStrings.GetString(20759))
-            .D = New Byte() {13, 10}
-            .ar = My.Settings.SaveMOV
+            .SizeField = Consts.AsciiEnc.GetBytes(VDownloader.RuntimeStrings.GetString(20759))
+            .SizeFieldEnd = New Byte() {13, 10}
+            .SaveEnabled = My.Settings.SaveMOV
         End With
 
-        Dim df9 As New FJ
+        Dim df9 As New FormatData
         With df9
             .A = VDownloader.RuntimeStrings.GetString(20736)
             .ak = DJ.A
@@ -110,43 +110,45 @@ Module EK
             .B = New Byte() {&H46, &H4C, &H56, 1, 5, 0, 0, 0, 9, 0, 0, 0, 0}
             ' This is the only entry that sets a byte run in B, uses EJ.C and fills F.
             .an = EJ.C
-            .C = Consts.AsciiEnc.GetBytes(VDownloader.RuntimeStrings.GetString(20759))
-            .D = New Byte() {13, 10}
+            .SizeField = Consts.AsciiEnc.GetBytes(VDownloader.RuntimeStrings.GetString(20759))
+            .SizeFieldEnd = New Byte() {13, 10}
             .F = Consts.AsciiEnc.GetBytes(VDownloader.RuntimeStrings.GetString(20873))
-            .ar = My.Settings.SaveFLV
+            .SaveEnabled = My.Settings.SaveFLV
         End With
-        ' jl is only appended to, so a second call adds every entry again.
-        jl.Add(df1)
-        jl.Add(df2)
-        jl.Add(df6)
-        jl.Add(df9)
+        ' Formats is only appended to, so a second call adds every entry again.
+        Formats.Add(df1)
+        Formats.Add(df2)
+        Formats.Add(df6)
+        Formats.Add(df9)
     End Sub
 #End Region
 #Region "Find FileSize - either from String in Filedata or Postdata"
     ' Find Position and length for File Size
-    Friend Function A(ByVal data() As Byte, ByVal ev As FJ, Optional ByVal i As Integer = 0, Optional ByVal ex As Boolean = False) As Long
+    Friend Function FindFileSize(ByVal data() As Byte, ByVal ev As FormatData, Optional ByVal i As Integer = 0, Optional ByVal ex As Boolean = False) As Long
 
-        Dim vStart As Integer = ArrayHelper.PosOf(Of Byte)(data, ev.C, i, ex, Nothing) '(Package , Identifier , Start position, Search from end Yes/No)
+        Dim vStart As Integer = ArrayHelper.PosOf(Of Byte)(data, ev.SizeField, i, ex, Nothing) '(Package , Identifier , Start position, Search from end Yes/No)
 
         '-- Fileinfo Field not found
         If vStart < 0 Then Return -1
 
-        Dim index As Integer = ArrayHelper.PosOf(Of Byte)(data, ev.D, vStart + 1, True, Nothing)
-        ' This is the length of the digits between the end of C and the start of D, e.g. vStart
-        ' 100, C.Length 16 and index 120 give 4 bytes from position 116.
-        Dim VBytes As Integer = (index - 1) - (vStart + ev.C.Length) + 1
+        Dim index As Integer = ArrayHelper.PosOf(Of Byte)(data, ev.SizeFieldEnd, vStart + 1, True, Nothing)
+        ' This is the length of the digits between the end of SizeField and the start of
+        ' SizeFieldEnd, e.g. vStart 100, SizeField.Length 16 and index 120 give 4 bytes from
+        ' position 116.
+        Dim VBytes As Integer = (index - 1) - (vStart + ev.SizeField.Length) + 1
         Dim cBytes(VBytes - 1) As Byte
-        Array.Copy(data, vStart + ev.C.Length, cBytes, 0, VBytes) '(Source,Start Position, Destination,Target Array Start Pos, Length)
+        Array.Copy(data, vStart + ev.SizeField.Length, cBytes, 0, VBytes) '(Source,Start Position, Destination,Target Array Start Pos, Length)
 
-        Return A(cBytes)
+        Return ParseFileSize(cBytes)
 
     End Function
 
 #End Region
 #Region "Show/Hide icon in System Tray"
-    Friend Sub A(ByVal showIcon As Boolean)
-        ' ju keeps the requested state, while only the context menu is attached or cleared here.
-        ju = showIcon
+    Friend Sub ShowTrayIcon(ByVal showIcon As Boolean)
+        ' TrayIconShown keeps the requested state, while only the context menu is attached or
+        ' cleared here.
+        TrayIconShown = showIcon
         If showIcon Then
             My.Forms.MainWindow.TrayIcon().ContextMenuStrip = My.Forms.MainWindow.cmsTray
         Else
@@ -155,23 +157,23 @@ Module EK
     End Sub
 #End Region
 #Region "Download Completed"
-    Friend Sub B(ByVal id As Integer)
+    Friend Sub DownloadCompleted(ByVal id As Integer)
 
-        ' An id missing from jv throws KeyNotFoundException.
-        Dim cl As RJ = jv(id)
+        ' An id missing from Downloads throws KeyNotFoundException.
+        Dim cl As Download = Downloads(id)
 
-        If Not cl.A() = PJ.A AndAlso cl.fq <> "" AndAlso Not cl.fs AndAlso Not cl.I Then
+        If Not cl.State() = PJ.A AndAlso cl.FilePath <> "" AndAlso Not cl.fs AndAlso Not cl.I Then
             Try
-                Process.Start(cl.fq)
+                Process.Start(cl.FilePath)
             Catch
                 ' Any failure to start the file leads to the codec prompt, keyed on the lowercased
                 ' extension.
-                A(IO.Path.GetExtension(cl.fq).ToLower)
+                AskForMediaPlayer(IO.Path.GetExtension(cl.FilePath).ToLower)
             End Try
         End If
     End Sub
 
-    Friend Sub A(ByVal extension As String)
+    Friend Sub AskForMediaPlayer(ByVal extension As String)
         Dim dr As DialogResult
         ' Only this extension gets the extra lead-in message, and every other extension shares one
         ' prompt.
@@ -181,11 +183,11 @@ Module EK
             dr = MessageBox.Show(VDownloader.RuntimeStrings.GetString(7583) & GNLang.WantToDownloadMP, GNLang.MPNotFound, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         End If
         If dr = DialogResult.Yes Then
-            B()
+            OpenCodecPage()
         End If
     End Sub
 
-    Friend Sub B()
+    Friend Sub OpenCodecPage()
 
         If My.Forms.MainWindow.WindowState <> FormWindowState.Minimized Then
             My.Forms.MainWindow.WindowState = FormWindowState.Minimized
@@ -194,7 +196,7 @@ Module EK
 
     End Sub
 #End Region
-    Friend Sub B(ByVal action As String)
+    Friend Sub OpenShopPage(ByVal action As String)
         Dim sB As String = VDownloader.RuntimeStrings.GetString(20731)
         Dim strTargetDir As String = VDownloader.RuntimeStrings.GetString(20908)
         If Not kb = VDownloader.RuntimeStrings.GetString(8169) Then
@@ -213,7 +215,7 @@ Module EK
     ''' Each byte becomes one character, and CInt parses the result, so empty or non-digit data
     ''' throws and values above Integer.MaxValue overflow.
     ''' </summary>
-    Friend Function A(ByVal data() As Byte) As Integer
+    Friend Function ParseFileSize(ByVal data() As Byte) As Integer
         Dim sb As New Text.StringBuilder
         '----> Reconstruct number from Bytes
         For i As Integer = 0 To data.Length - 1
@@ -225,7 +227,7 @@ Module EK
     End Function
 #End Region
 
-    Friend Sub C()
+    Friend Sub ShowMainWindow()
         My.Forms.MainWindow.ShowDialog()
     End Sub
 End Module

@@ -1,8 +1,9 @@
 Namespace A
 ''' <summary>
-''' Holds only fields. ap, ar, ak and an have initializers, and every array field starts as Nothing.
+''' Holds only fields. ap, SaveEnabled, ak and an have initializers, and every array field starts as
+''' Nothing.
 ''' </summary>
-Friend NotInheritable Class FJ
+Friend NotInheritable Class FormatData
 
     Friend A As String
 
@@ -16,9 +17,9 @@ Friend NotInheritable Class FJ
 
     Friend an As EJ = EJ.A
 
-    Friend C() As Byte
+    Friend SizeField() As Byte
 
-    Friend D() As Byte
+    Friend SizeFieldEnd() As Byte
     Friend E() As Byte
 
     Friend ao As Integer
@@ -27,6 +28,6 @@ Friend NotInheritable Class FJ
     Friend ap As String = "root/vd5"
     Friend aq() As Boolean
 
-    Friend ar As Boolean = True
+    Friend SaveEnabled As Boolean = True
 End Class
 End Namespace

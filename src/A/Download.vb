@@ -3,18 +3,18 @@ Namespace A
 ''' One download. Its state is set by the code that creates it; fs and I keep the saved file from
 ''' being opened when the download completes.
 ''' </summary>
-Friend NotInheritable Class RJ
-    Private state As PJ
-    Friend fq As String = ""
+Friend NotInheritable Class Download
+    Private currentState As PJ
+    Friend FilePath As String = ""
     Friend fs As Boolean = False
     Friend I As Boolean = False
 
     Friend Sub New(ByVal state As PJ)
-        Me.state = state
+        currentState = state
     End Sub
 
-    Friend Function A() As PJ
-        Return state
+    Friend Function State() As PJ
+        Return currentState
     End Function
 End Class
 End Namespace
