@@ -24,7 +24,7 @@ Partial Class MainWindow
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
     Me.components = New System.ComponentModel.Container()
-    Me.lvDownloads = New Global.A.AK()
+    Me.lvDownloads = New Global.A.ListViewEx()
     Me.niTray = New System.Windows.Forms.NotifyIcon(Me.components)
     Me.cmsTray = New System.Windows.Forms.ContextMenuStrip(Me.components)
     Me.miAbout = New System.Windows.Forms.ToolStripMenuItem()
@@ -66,7 +66,7 @@ Partial Class MainWindow
     Me.ResumeLayout(false)
 
 End Sub
-    Friend WithEvents lvDownloads As Global.A.AK
+    Friend WithEvents lvDownloads As Global.A.ListViewEx
     Friend WithEvents niTray As System.Windows.Forms.NotifyIcon
     Friend WithEvents cmsTray As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents miAbout As System.Windows.Forms.ToolStripMenuItem

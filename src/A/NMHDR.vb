@@ -3,13 +3,13 @@ Namespace A
 ''' <summary>
 ''' IntPtr fields follow the process pointer size, so this structure is larger in 64-bit processes.
 ''' </summary>
-Friend Structure EN
+Friend Structure NMHDR
 
-    Friend X As IntPtr
+    Friend hwndFrom As IntPtr
 
-    Friend hWND As IntPtr
+    Friend idFrom As IntPtr
 
-    Friend Param As Integer
+    Friend code As Integer
 
 End Structure
 

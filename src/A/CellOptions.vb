@@ -1,8 +1,8 @@
 Namespace A
 ''' <summary>
-''' Cell options read by AK.OnDrawSubItem from a sub-item's Tag.
+''' Cell options read by ListViewEx.OnDrawSubItem from a sub-item's Tag.
 ''' </summary>
-Friend NotInheritable Class BK
+Friend NotInheritable Class CellOptions
     Friend Tag As Object
     Friend Image As Image
     Friend TextEllipsisPath As Boolean = False

@@ -6,7 +6,7 @@ Namespace A
 ''' Owner-drawn list view. Details view gets gradient row highlights, other views are drawn by
 ''' default, and EmptyText is painted centred after the normal paint when there are no items.
 ''' </summary>
-Friend NotInheritable Class AK
+Friend NotInheritable Class ListViewEx
     Inherits ListView
 
     Friend SelectedGradientTop As Color = Color.FromArgb(252, 233, 157)
@@ -98,14 +98,14 @@ Friend NotInheritable Class AK
         Get
             ' Without a handle there is no style to read, so no scroll bar is reported.
             If Not IsHandleCreated Then Return False
-            Return (AN.D(Handle, GWL_STYLE) And WS_VSCROLL) <> 0
+            Return (NativeMethods.GetWindowLong(Handle, GWL_STYLE) And WS_VSCROLL) <> 0
         End Get
     End Property
 
     Friend ReadOnly Property HasHScrollBar As Boolean
         Get
             If Not IsHandleCreated Then Return False
-            Return (AN.D(Handle, GWL_STYLE) And WS_HSCROLL) <> 0
+            Return (NativeMethods.GetWindowLong(Handle, GWL_STYLE) And WS_HSCROLL) <> 0
         End Get
     End Property
 
@@ -150,8 +150,8 @@ Friend NotInheritable Class AK
                 End If
             End If
         ElseIf m.Msg = &H204E Then 'WM_REFLECT + WM_NOTIFY
-            Dim nm As EN = CType(m.GetLParam(GetType(EN)), EN)
-            If nm.Param = -12 Then 'NM_CUSTOMDRAW 
+            Dim nm As NMHDR = CType(m.GetLParam(GetType(NMHDR)), NMHDR)
+            If nm.code = -12 Then 'NM_CUSTOMDRAW 
                 ' Outside a WM_PAINT the notification is dropped and nothing is owner-drawn.
                 If _ERender Then MyBase.WndProc(m)
             Else
@@ -301,11 +301,11 @@ Friend NotInheritable Class AK
                 End Using
             End If
 
-            ' A BK in the Tag marks a cell with an image, a progress bar, or both.
-            If e.SubItem.Tag IsNot Nothing AndAlso TypeOf e.SubItem.Tag Is BK Then
-                Dim SPB As BK = DirectCast(e.SubItem.Tag, BK)
+            ' A CellOptions in the Tag marks a cell with an image, a progress bar, or both.
+            If e.SubItem.Tag IsNot Nothing AndAlso TypeOf e.SubItem.Tag Is CellOptions Then
+                Dim SPB As CellOptions = DirectCast(e.SubItem.Tag, CellOptions)
                 If SPB.Image IsNot Nothing Then
-                    e.Graphics.DrawImage(CType(e.SubItem.Tag, BK).Image, New PointF(e.Bounds.X + p, e.Bounds.Y))
+                    e.Graphics.DrawImage(CType(e.SubItem.Tag, CellOptions).Image, New PointF(e.Bounds.X + p, e.Bounds.Y))
                     ' The image takes 18 pixels; bar and text move right by that much.
                     OffSetW = 18
                 End If
@@ -419,11 +419,11 @@ Friend NotInheritable Class AK
     ''' Stops repainting until ResumeRedraw is called; calls should be paired.
     ''' </summary>
     Friend Sub SuspendRedraw()
-        AN.B(Handle, &HB, 0, IntPtr.Zero) 'WM_SETREDRAW
+        NativeMethods.SendMessage(Handle, &HB, 0, IntPtr.Zero) 'WM_SETREDRAW
     End Sub
 
     Friend Sub ResumeRedraw(Optional Invalidate As Boolean = True)
-        AN.B(Handle, &HB, 1, IntPtr.Zero) 'WM_SETREDRAW
+        NativeMethods.SendMessage(Handle, &HB, 1, IntPtr.Zero) 'WM_SETREDRAW
         ' The parameter shadows the method, hence Me.
         If Invalidate Then Me.Invalidate()
     End Sub

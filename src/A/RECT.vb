@@ -1,6 +1,6 @@
 Namespace A
 
-Friend Structure DN
+Friend Structure RECT
 
     Friend Left As Integer
 

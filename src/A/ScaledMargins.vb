@@ -4,7 +4,7 @@ Namespace A
 ''' Setters multiply by GraphicsFX.HidpiScalingW before storing, so getters return the scaled value rather than the one
 ''' assigned.
 ''' </summary>
-Friend Structure BN
+Friend Structure ScaledMargins
 
     Private mLeft As Integer
 
