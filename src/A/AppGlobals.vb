@@ -38,8 +38,7 @@ Module AppGlobals
     ''' and any other value uses the other code.
     ''' </summary>
     Friend Sub SetUILanguage(ByVal language As Integer)
-        Dim asLang As Integer = My.Settings.Language
-        If asLang = 1 Then
+        If My.Settings.Language = 1 Then
             My.Application.ChangeUICulture(VDownloader.RuntimeStrings.GetString(20726))
         Else
             My.Application.ChangeUICulture(VDownloader.RuntimeStrings.GetString(20731))

@@ -123,10 +123,10 @@ Namespace A
         End Function
         Friend Function isOtherDblInstance() As Boolean
             ' Check for other (possible duplicate application
-            Dim cr As Boolean, asmn As String = AppFileName
+            Dim cr As Boolean
             ' The mutex name is built from the executable file name, so a copy started under
             ' another file name is not detected.
-            _AppMutEx = New Threading.Mutex(True, "UniqueAppIDD" & asmn, _
+            _AppMutEx = New Threading.Mutex(True, "UniqueAppIDD" & AppFileName, _
                                             cr)
             ' The mutex is released at once because it only marks that an instance exists. The
             ' _AppMutEx field keeps the handle, and with it the name, alive while the app runs.

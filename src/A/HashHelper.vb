@@ -48,9 +48,8 @@ Friend Module HashHelper
         If texts.Length = 0 Then Return New String(-1) {}
         Dim hasher As Security.Cryptography.HashAlgorithm = GetHasher(algorithm)
         Dim results(texts.Length - 1) As String
-        Dim startIndex As Integer = 0
         Dim lastIndex As Integer = texts.Length - 1
-        Dim index As Integer = startIndex
+        Dim index As Integer = 0
         Do While index <= lastIndex
             Dim item As String = texts(index)
             Dim hash() As Byte
@@ -92,9 +91,8 @@ Friend Module HashHelper
         If texts.Length = 0 Then Return New Byte(-1)() {}
         Dim hasher As Security.Cryptography.HashAlgorithm = GetHasher(algorithm)
         Dim results(texts.Length - 1)() As Byte
-        Dim startIndex As Integer = 0
         Dim lastIndex As Integer = texts.Length - 1
-        Dim index As Integer = startIndex
+        Dim index As Integer = 0
         Do While index <= lastIndex
             Dim item As String = texts(index)
             Dim hash() As Byte

@@ -305,7 +305,7 @@ Friend NotInheritable Class ListViewEx
             If e.SubItem.Tag IsNot Nothing AndAlso TypeOf e.SubItem.Tag Is CellOptions Then
                 Dim SPB As CellOptions = DirectCast(e.SubItem.Tag, CellOptions)
                 If SPB.Image IsNot Nothing Then
-                    e.Graphics.DrawImage(CType(e.SubItem.Tag, CellOptions).Image, New PointF(e.Bounds.X + p, e.Bounds.Y))
+                    e.Graphics.DrawImage(SPB.Image, New PointF(e.Bounds.X + p, e.Bounds.Y))
                     ' The image takes 18 pixels; bar and text move right by that much.
                     OffSetW = 18
                 End If

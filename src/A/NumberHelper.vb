@@ -211,9 +211,9 @@ End Class
                     ' * 36 + 3, giving "73", and -255 gives "-73".
                     Dim negative As Boolean = number < 0L
                     Do While number <> 0L
-                        Dim quotient As Long = number \ CLng(toBase)
-                        builder.Append(symbols(CInt(Math.Abs(number - quotient * CLng(toBase)))))
-                        number \= CLng(toBase)
+                        Dim quotient As Long = number \ toBase
+                        builder.Append(symbols(CInt(Math.Abs(number - quotient * toBase))))
+                        number \= toBase
                     Loop
                     If negative Then builder.Append("-"c)
                     Dim reversed(builder.Length - 1) As Char
@@ -254,7 +254,7 @@ End Class
             End If
             If digit < 0 Then Throw New FormatException()
             result += digit * multiplier
-            multiplier *= CLng(fromBase)
+            multiplier *= fromBase
         Next index
         Return result
     End Function

@@ -94,13 +94,11 @@ Friend NotInheritable Class Randomizer
         Dim y As Integer = stateY
         Dim z As Integer = stateZ
         Dim w As Integer = stateW
-        Dim index As Integer
-        Dim startIndex As Integer = 0
+        Dim index As Integer = 0
         ' Writes four bytes per step while four still fit. A 10-byte buffer takes steps at 0 and
         ' 4, and one tail step fills bytes 8 and 9. An empty buffer draws nothing and leaves the
         ' state unchanged.
         Dim lastStart As Integer = buffer.Length - 3
-        index = startIndex
         Do While index < lastStart
             Dim temp As Integer = x Xor x << 11
             x = y

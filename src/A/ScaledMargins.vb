@@ -20,7 +20,7 @@ Friend Structure ScaledMargins
         End Get
         Set(ByVal value As Integer)
             ' CInt rounds half to even, so a factor of 1.25 turns 10 into 12, not 13.
-            mLeft = CInt(CSng(value * GraphicsFX.HidpiScalingW))
+            mLeft = CInt(value * GraphicsFX.HidpiScalingW)
         End Set
     End Property
 
@@ -29,7 +29,7 @@ Friend Structure ScaledMargins
             Return mRight
         End Get
         Set(ByVal value As Integer)
-            mRight = CInt(CSng(value * GraphicsFX.HidpiScalingW))
+            mRight = CInt(value * GraphicsFX.HidpiScalingW)
         End Set
     End Property
 
@@ -38,7 +38,7 @@ Friend Structure ScaledMargins
             Return mTop
         End Get
         Set(ByVal value As Integer)
-            mTop = CInt(CSng(value * GraphicsFX.HidpiScalingW))
+            mTop = CInt(value * GraphicsFX.HidpiScalingW)
         End Set
     End Property
 
@@ -47,7 +47,7 @@ Friend Structure ScaledMargins
             Return mBottom
         End Get
         Set(ByVal value As Integer)
-            mBottom = CInt(CSng(value * GraphicsFX.HidpiScalingW))
+            mBottom = CInt(value * GraphicsFX.HidpiScalingW)
         End Set
     End Property
 
