@@ -123,20 +123,20 @@ Module AppGlobals
 #End Region
 #Region "Find FileSize - either from String in Filedata or Postdata"
     ' Find Position and length for File Size
-    Friend Function FindFileSize(ByVal data() As Byte, ByVal ev As FormatData, Optional ByVal i As Integer = 0, Optional ByVal ex As Boolean = False) As Long
+    Friend Function FindFileSize(ByVal data() As Byte, ByVal format As FormatData, Optional ByVal startIndex As Integer = 0, Optional ByVal fromEnd As Boolean = False) As Long
 
-        Dim vStart As Integer = ArrayHelper.PosOf(Of Byte)(data, ev.SizeField, i, ex, Nothing) '(Package , Identifier , Start position, Search from end Yes/No)
+        Dim vStart As Integer = ArrayHelper.PosOf(Of Byte)(data, format.SizeField, startIndex, fromEnd, Nothing) '(Package , Identifier , Start position, Search from end Yes/No)
 
         '-- Fileinfo Field not found
         If vStart < 0 Then Return -1
 
-        Dim index As Integer = ArrayHelper.PosOf(Of Byte)(data, ev.SizeFieldEnd, vStart + 1, True, Nothing)
+        Dim index As Integer = ArrayHelper.PosOf(Of Byte)(data, format.SizeFieldEnd, vStart + 1, True, Nothing)
         ' This is the length of the digits between the end of SizeField and the start of
         ' SizeFieldEnd, e.g. vStart 100, SizeField.Length 16 and index 120 give 4 bytes from
         ' position 116.
-        Dim VBytes As Integer = (index - 1) - (vStart + ev.SizeField.Length) + 1
+        Dim VBytes As Integer = (index - 1) - (vStart + format.SizeField.Length) + 1
         Dim cBytes(VBytes - 1) As Byte
-        Array.Copy(data, vStart + ev.SizeField.Length, cBytes, 0, VBytes) '(Source,Start Position, Destination,Target Array Start Pos, Length)
+        Array.Copy(data, vStart + format.SizeField.Length, cBytes, 0, VBytes) '(Source,Start Position, Destination,Target Array Start Pos, Length)
 
         Return ParseFileSize(cBytes)
 
@@ -159,15 +159,15 @@ Module AppGlobals
     Friend Sub DownloadCompleted(ByVal id As Integer)
 
         ' An id missing from Downloads throws KeyNotFoundException.
-        Dim cl As Download = Downloads(id)
+        Dim finished As Download = Downloads(id)
 
-        If Not cl.State() = PJ.A AndAlso cl.FilePath <> "" AndAlso Not cl.fs AndAlso Not cl.I Then
+        If Not finished.State() = PJ.A AndAlso finished.FilePath <> "" AndAlso Not finished.fs AndAlso Not finished.I Then
             Try
-                Process.Start(cl.FilePath)
+                Process.Start(finished.FilePath)
             Catch
                 ' Any failure to start the file leads to the codec prompt, keyed on the lowercased
                 ' extension.
-                AskForMediaPlayer(IO.Path.GetExtension(cl.FilePath).ToLower)
+                AskForMediaPlayer(IO.Path.GetExtension(finished.FilePath).ToLower)
             End Try
         End If
     End Sub
