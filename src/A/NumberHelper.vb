@@ -14,8 +14,8 @@ End Class
     ''' <param name="maxValue">The max boundary.</param>
     ''' <returns>The nearest boundary in case the value falls outside its range, else returns the value itself.</returns>
     <IL()> Friend Function Clamp(ByVal value As Integer, Optional ByVal minValue As Integer = 0, Optional ByVal maxValue As Integer = Integer.MaxValue) As Integer
-        ' Clamp(15, 0, 10) returns 10 and Clamp(-3) returns 0. If minValue exceeds maxValue, a value below
-        ' minValue still returns minValue.
+        ' Clamp(15, 0, 10) returns 10 and Clamp(-3) returns 0. If minValue exceeds maxValue, a value
+        ' below minValue still returns minValue.
         If value < minValue Then
             Return minValue
         ElseIf value > maxValue Then

@@ -1,8 +1,8 @@
 Namespace A
 
 ''' <summary>
-''' Setters multiply by GraphicsFX.HidpiScalingW before storing, so getters return the scaled value rather than the one
-''' assigned.
+''' Setters multiply by GraphicsFX.HidpiScalingW before storing, so getters return the scaled value
+''' rather than the one assigned.
 ''' </summary>
 Friend Structure ScaledMargins
 

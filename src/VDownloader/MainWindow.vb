@@ -12,7 +12,8 @@ Public NotInheritable Class MainWindow
     End Sub
 
     ''' <summary>
-    ''' The tray icon. AppGlobals attaches cmsTray to it, or detaches it while the About box is open.
+    ''' The tray icon. AppGlobals attaches cmsTray to it, or detaches it while the About box is
+    ''' open.
     ''' </summary>
     Friend Function TrayIcon() As NotifyIcon
         Return niTray
